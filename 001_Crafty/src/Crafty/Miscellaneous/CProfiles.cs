@@ -1,0 +1,43 @@
+using System;
+using System.Windows.Forms;
+using System.Runtime.InteropServices;
+using Crafty.Collections;
+using Crafty.Configuration;
+using Crafty.Events;
+using Crafty.FileSystem;
+namespace Crafty.Miscellaneous {
+internal unsafe class CProfiles:IDisposable {
+
+	[StructLayout(LayoutKind.Sequential)]
+	private class SFileSystemProfileEventHandler
+	{
+		[MarshalAs(UnmanagedType.FunctionPtr)]
+		public FileSystemProfileEventHandler pFileSystemProfileEventHandler;
+		public SFileSystemProfileEventHandler(FileSystemProfileEventHandler pFileSystemProfileEventHandler){this.pFileSystemProfileEventHandler=pFileSystemProfileEventHandler;}
+	}
+	private CGameInfo *pGameInfo;
+	private CFileSystem *pFileSystem;
+	private ToolStripStatusLabel pProfileLabel;
+	private ToolStripMenuItem pProfileMenu;
+	private SFileSystemProfileEventHandler pOnProfileChangedWrapper;
+	private CEvent *pOnProfileChanged;
+	private void RemoveProfileChangedHandler(){Globals.list_remove((CList *)((byte *)pFileSystem+148),pOnProfileChanged);}
+	private delegate void FileSystemProfileEventHandler(CFileSystemProfileEventArgs *p0);
+	/// <summary>
+	/// Untagged items are treated as submenus and searched recursively. Tagged items hold a profile
+	/// name. Every drop-down item must be a ToolStripMenuItem, or the cast throws.
+	/// </summary>
+	private void UpdateChecked(ToolStripMenuItem pMenuItem,string pProfile){if(pMenuItem.Tag==null){int i=0;
+	if(i<pMenuItem.DropDownItems.Count){
+	do{UpdateChecked((ToolStripMenuItem)pMenuItem.DropDownItems[i],pProfile);
+	i++;}while(i<pMenuItem.DropDownItems.Count);}}
+	else{byte flag=string.Compare((string)pMenuItem.Tag,pProfile,true)==0?(byte)1:(byte)0;
+	pMenuItem.Checked=flag!=0;}}
+	
+	/// <summary>
+	/// Only a call with disposing true unhooks the profile-changed event.
+	/// </summary>
+	protected virtual void Dispose([MarshalAs(UnmanagedType.U1)] bool disposing){if(disposing){Globals.list_remove((CList *)((byte *)pFileSystem+148),pOnProfileChanged);}}
+	public void Dispose(){Dispose(true);System.GC.SuppressFinalize(this);}
+}
+}
