@@ -266,6 +266,35 @@ public class vmtCore{
 
 	}
 
+	/// <summary>
+	/// WriteVMT already writes the second texture and the second surface prop when they are set,
+	/// so a blended material is that same file.
+	/// </summary>
 	public void WriteBlendedVMT(string blendedVmtPath) {
+
+		WriteVMT(blendedVmtPath);
+	}
+
+	/// <summary>
+	/// Writes a batch file that runs vtex on matPathSet\baseTextureSet; vtex reads the texture's
+	/// option .txt beside it. With quietCompileSet at 1 vtex does not wait for a key at the end.
+	/// </summary>
+	public void WriteVTF(string batPath) {
+
+		try {
+
+			StreamWriter writeStream = new StreamWriter(batPath);
+
+			writeStream.WriteLine("@echo off");
+			if(quietCompileSet == 1)	{ writeStream.WriteLine("vtex.exe -nopause \"{0}\\{1}\"", matPathSet, baseTextureSet); }
+			else						{ writeStream.WriteLine("vtex.exe \"{0}\\{1}\"", matPathSet, baseTextureSet); }
+
+			writeStream.Close();
+		}
+
+		catch(Exception e) {
+
+			MessageBox.Show(e.Message, "VTF Error");
+		}
 	}
 }

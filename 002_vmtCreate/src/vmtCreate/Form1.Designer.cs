@@ -2720,6 +2720,9 @@ namespace vmtCreate
                 baseTexture.Filter = "TGA Files (*.tga)|*.tga";
             }
             baseTexture.ShowDialog();
+            // The Windows dialog moves the current directory to the chosen file's folder, which
+            // compileDir takes; Mono's does not, so the move is made here.
+            if (baseTexture.FileName.Length != 0) System.IO.Directory.SetCurrentDirectory(System.IO.Path.GetDirectoryName(baseTexture.FileName));
             this.compileDir = System.IO.Directory.GetCurrentDirectory();
             string newbasetex;
             newbasetex = System.IO.Path.GetFileName(baseTexture.FileName);
@@ -3346,6 +3349,7 @@ namespace vmtCreate
         {
             ModSetup newMod = new ModSetup();
             newMod.ShowDialog();
+            LoadModSetup();
         }
 
 		private void menuEditor_Click(object sender, System.EventArgs e)

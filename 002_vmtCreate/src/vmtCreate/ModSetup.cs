@@ -202,5 +202,40 @@ namespace vmtCreate {
 
 		private void ModSetup_Closing(object sender, System.ComponentModel.CancelEventArgs e) {
 		}
+
+		/// <summary>
+		/// The two folders are kept in the current user's registry; a folder never saved reads "".
+		/// </summary>
+		private const string settingsKey = "Software\\vmtCreate";
+
+		internal static string GetFolder(string name) {
+
+			Microsoft.Win32.RegistryKey key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(settingsKey);
+			if(key == null) {
+				return "";
+			}
+			string folder = (string)key.GetValue(name, "");
+			key.Close();
+			return folder;
+		}
+
+		private void ModSetup_Load(object sender, System.EventArgs e) {
+
+			materialSrcDirBox.Text	= GetFolder("MaterialSrc");
+			materialsDirBox.Text	= GetFolder("Materials");
+		}
+
+		/// <summary>
+		/// Saves both folders and closes; Cancel closes through its DialogResult without saving.
+		/// </summary>
+		private void okButton_Click(object sender, System.EventArgs e) {
+
+			Microsoft.Win32.RegistryKey key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(settingsKey);
+			key.SetValue("MaterialSrc", materialSrcDirBox.Text);
+			key.SetValue("Materials", materialsDirBox.Text);
+			key.Close();
+
+			Close();
+		}
 	}
 }
