@@ -9,7 +9,7 @@ packages=${NUGET_PACKAGES:-$(dotnet nuget locals global-packages -l | sed 's/^gl
 runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 total=0 bad=0 status=0
 for dll in */tests/bin/Debug/net48/*.Tests.dll; do
-  log=$(MONO_IOMAP=all xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none 2>&1) || status=1
+  log=$(MONO_IOMAP=all timeout 900 xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none 2>&1) || status=1
   echo "$log"
   summary=$(echo "$log" | grep -E 'Total: [0-9]+' | tail -1)
   [ -n "$summary" ] || { status=1; bad=$((bad + 1)); continue; }

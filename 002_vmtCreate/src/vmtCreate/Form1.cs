@@ -219,6 +219,9 @@ namespace vmtCreate
             return value;
         }
 
+		/// <summary>
+		/// Opens the documentation that ships beside the program.
+		/// </summary>
 		private void menuDocs_Click(object sender, System.EventArgs e)
         {
             System.Diagnostics.Process.Start(System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "vmtCreate.txt"));

@@ -25,7 +25,7 @@ namespace vmtCreate {
 
 			this.versionLabel.Location = new System.Drawing.Point(16, 48);
 			this.versionLabel.Size = new System.Drawing.Size(224, 16);
-			this.versionLabel.Text = "Version " + Application.ProductVersion;
+			this.versionLabel.Text = "Version " + typeof(about).Assembly.GetName().Version;
 
 			this.okButton.DialogResult = System.Windows.Forms.DialogResult.OK;
 			this.okButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat;
