@@ -32,6 +32,13 @@ Module _Module
     Public frmVtexGuitxtLVtex As String
 
     ''' <summary>
+    ''' True when the folder exists; the copy steps create it when it does not.
+    ''' </summary>
+    Public Function FolderExists(ByVal sFolder As String) As Boolean
+        Return System.IO.Directory.Exists(sFolder)
+    End Function
+
+    ''' <summary>
     ''' Blue, green, red, reserved is the Windows RGBQUAD byte order; reordering these fields would
     ''' swap colour channels.
     ''' </summary>

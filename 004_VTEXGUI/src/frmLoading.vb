@@ -10,7 +10,7 @@ Public Class frmLoading
     End Sub
 
 Private Declare Function CopyFile Lib "kernel32" Alias "CopyFileA" (ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal bFailIfExists As Long) As Long
-Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Object) As Integer
+Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Integer) As Integer
 Private Declare Function ReleaseCapture Lib "user32" Alias "ReleaseCapture" () As Integer
 Private Const WM_NCLBUTTONDOWN As Short = &HA1
 Private Const HTCAPTION As Short = 2

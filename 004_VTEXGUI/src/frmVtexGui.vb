@@ -8,7 +8,7 @@ Public Class frmVtexGui
     Private Const WM_NCLBUTTONDOWN As Int16 = &HA1
     Private Const HTCAPTION As Int16 = 2
     Private Declare Function ReleaseCapture Lib "user32" () As Integer
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Object) As Integer
+    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Integer) As Integer
 
     Public Sub New()
         MyBase.New()
@@ -89,13 +89,14 @@ Public Class frmVtexGui
         Else
             sShaderName = "LightmappedGeneric" ' If the shader name textbox is empty use LightMappedGeneric as the Shader.
         End If
+        ' A slash counts like a backslash, as it does on Windows and in paths from Mono's dialogs.
         ' If there is no backslash, slash_loc stays 0 and the whole text is used as the name. For
         ' "C:\art\wall.tga" the last slash is at 7, so the name is the last 8 characters,
         ' "wall.tga".
         For iLoopSort = 1 To Len(sTga_location) ' For every chacacter in the path, cause we want to remove the last piece of text that includes the first slash.
             Dim temp As String
             temp = Mid(sTga_location, iLoopSort, 1)
-            If temp = "\" Then
+            If temp = "\" Or temp = "/" Then
                 slash_loc = iLoopSort ' We get the location of the last \ in sTga_location.
             End If
         Next iLoopSort
@@ -283,6 +284,21 @@ Public Class frmVtexGui
         End If
     End Sub
 
+    ''' <summary>
+    ''' Browses for the sourcesdk_content folder; Cancel or an empty choice keeps the previous path.
+    ''' </summary>
+    Private Sub btnSearch1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim sTemp As String
+        Dim result As DialogResult
+        sTemp = txtLVtex.Text
+        result = FolderBrowserDialog1.ShowDialog()
+        If result <> 1 Or FolderBrowserDialog1.SelectedPath = "" Then
+            txtLVtex.Text = sTemp
+        Else
+            txtLVtex.Text = FolderBrowserDialog1.SelectedPath
+        End If
+    End Sub
+
     Private Sub btnOpenSourceSDK_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenSourceSDK.Click
         ' Any error from starting Explorer is ignored.
         Try
@@ -299,7 +315,7 @@ Public Class frmVtexGui
             path_txt = txtLTGA.Text
             For i = 1 To Len(path_txt)
                 temp = Mid(path_txt, i, 1)
-                If temp = "\" Then
+                If temp = "\" Or temp = "/" Then
                     loc = i
                 End If
             Next i

@@ -14,7 +14,7 @@ Partial Public Class frmWadConversion
     Const HTCAPTION As Short = 2
     Const WM_NCLBUTTONDOWN As Short = &HA1s
     Private Declare Function ReleaseCapture Lib "user32" () As Integer
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Object) As Integer
+    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Integer) As Integer
     Private Sub Form_MouseMove(ByVal Button As Integer, ByVal Shift As Integer, ByVal X As Single, ByVal Y As Single)
         ReleaseCapture()
         Dim intReturnVal As Long = SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
@@ -95,9 +95,9 @@ Partial Public Class frmWadConversion
         strWadPath = txtWad.Text
 
         strFileNameCode = Chr(34) & strWadPath & Chr(34)
-        For intChar = 1 To Len(strWadPath) 'Loop for searching for the last \
+        For intChar = 1 To Len(strWadPath) 'Loop for searching for the last \ (or /, which Windows takes too)
             strBackSlash = Mid$(strWadPath, intChar, 1)
-            If strBackSlash = "\" Then
+            If strBackSlash = "\" Or strBackSlash = "/" Then
                 intSlash = intChar
             End If
         Next
@@ -192,6 +192,19 @@ Partial Public Class frmWadConversion
             Exit Sub
         End If
         txtWad.Text = OpenFileDialog1.FileName
+    End Sub
+    ''' <summary>
+    ''' Browses for the sourcesdk_content folder; on cancel or an empty choice the previous path is kept.
+    ''' </summary>
+    Private Sub btnSearch1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim strLastSavefrom As String
+        strLastSavefrom = txtLVtex.Text
+        Dim result As DialogResult = FolderBrowserDialog1.ShowDialog()
+        If result <> DialogResult.OK Or FolderBrowserDialog1.SelectedPath = "" Then
+            txtLVtex.Text = strLastSavefrom
+            Exit Sub
+        End If
+        txtLVtex.Text = FolderBrowserDialog1.SelectedPath
     End Sub
     Private Sub frmWadConversion_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cboGame.Items.add("Half-Life 2")

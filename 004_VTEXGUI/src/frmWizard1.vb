@@ -9,7 +9,7 @@ Public Class frmWizard1
     Private Const WM_NCLBUTTONDOWN As Short = &HA1S
     Private Declare Function CopyFile Lib "kernel32" Alias "CopyFileA" (ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal bFailIfExists As Long) As Long
     Private Declare Function ReleaseCapture Lib "user32" () As Int32
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Int32, ByVal wMsg As Int32, ByVal wParam As Int32, ByRef lParam As Object) As Int32
+    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Int32, ByVal wMsg As Int32, ByVal wParam As Int32, ByRef lParam As Integer) As Int32
 
     Public Sub New()
         MyBase.New()

@@ -5,7 +5,7 @@ Public Class frmWizard2
     'Use both of these to drag a form by it's border
     '
     Private Declare Function ReleaseCapture Lib "user32" () As Integer
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Object) As Integer
+    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Integer) As Integer
 
     Private Sub Form_MouseMove _
                 (ByVal Button As Integer, ByVal Shift As Integer, _
@@ -75,6 +75,17 @@ Public Class frmWizard2
             Shell("explorer.exe " & Chr(34) & Replace(Me.txtLVtex.Text, Chr(34), "") & Chr(34), AppWinStyle.MaximizedFocus)
         Catch
         End Try
+    End Sub
+
+    Private Sub btnSearch1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim sCurrentTxt As String = Me.txtLVtex.Text
+        Dim Result As DialogResult = FolderBrowserDialog1.ShowDialog()
+        ' Cancel or an empty choice keeps the path the user had typed.
+        If Not Result = DialogResult.OK Or FolderBrowserDialog1.SelectedPath = "" Then
+            Me.txtLVtex.Text = sCurrentTxt
+        Else
+            Me.txtLVtex.Text = FolderBrowserDialog1.SelectedPath
+        End If
     End Sub
 
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click

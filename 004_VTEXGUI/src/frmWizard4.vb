@@ -14,7 +14,7 @@ Partial Public Class frmWizard4
 
     Private Declare Function ReleaseCapture Lib "user32" Alias "ReleaseCapture" () As Integer
     Private Declare Function CopyFile Lib "kernel32" Alias "CopyFileA" (ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal bFailIfExists As Long) As Long
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Object) As Integer
+    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Integer) As Integer
     Private Const HTCAPTION As Short = &H2S, WM_NCLBUTTONDOWN As Short = &HA1S
     Private Overloads Sub Form_MouseMove(ByVal Button As Integer, ByVal Shift As Integer, ByVal X As Single, ByVal Y As Single)
         ReleaseCapture()
@@ -56,11 +56,11 @@ Partial Public Class frmWizard4
         Try
             Dim sCurrentDir As String
             sCurrentDir = txtLTGA.Text()
-            ' Finds the last backslash, e.g. "C:\tex\a.tga" has it at 7, which leaves "C:\tex" to
+            ' Finds the last backslash (or slash), e.g. "C:\tex\a.tga" has it at 7, which leaves "C:\tex" to
             ' open.
             For f = 1 To Len(sCurrentDir)
                 sChar = CStr(Mid(sCurrentDir, f, 1))
-                If sChar = "\" Then
+                If sChar = "\" Or sChar = "/" Then
                     iPosCount = f
                 End If
             Next f

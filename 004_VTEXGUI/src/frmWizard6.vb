@@ -7,7 +7,7 @@ Public Class frmWizard6
 	Const HTCAPTION As Short = 2
 	Const WM_NCLBUTTONDOWN As Short = &HA1S
 	Private Declare Function ReleaseCapture Lib "user32"  () As Integer
-	Private Declare Function SendMessage Lib "user32"  Alias "SendMessageA"(ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Object) As Integer
+	Private Declare Function SendMessage Lib "user32"  Alias "SendMessageA"(ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Integer) As Integer
 
 	Public Sub New()
 		MyBase.New()
@@ -76,13 +76,26 @@ Public Class frmWizard6
         f.Show()
 	End Sub
 	
+	''' <summary>
+	''' Browses for the folder of .tga files; Cancel or an empty choice keeps the typed path.
+	''' </summary>
+	Private Sub btnSearch2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		Dim sCurrentTxt As String = txtLTGA.Text
+		Dim Result As DialogResult = FolderBrowserDialog1.ShowDialog()
+		If Not Result = DialogResult.OK Or FolderBrowserDialog1.SelectedPath = "" Then
+			txtLTGA.Text = sCurrentTxt
+		Else
+			txtLTGA.Text = FolderBrowserDialog1.SelectedPath
+		End If
+	End Sub
+	
 	Private Sub radCopyOne_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
 		mbCopyFolder = True
 		
 	End Sub
 	
 	''' <summary>
-	''' Opens Explorer on the parent of the typed path by cutting at the last backslash:
+	''' Opens Explorer on the parent of the typed path by cutting at the last backslash (or slash):
 	''' "C:\tex\a.tga" has its last "\" at 7, giving "C:\tex". With no backslash, i stays 0, Left
 	''' gets -1 and throws; the empty Catch turns that into doing nothing.
 	''' </summary>
@@ -96,7 +109,7 @@ Public Class frmWizard6
 			var = txtLTGA.Text
 			For j = 1 To Len(var)
 				tmp = Mid(var, j, 1)
-				If tmp = "\" Then i = j
+				If tmp = "\" Or tmp = "/" Then i = j
 			Next j
 			If var <> "" Then var = Microsoft.VisualBasic.Left(var, i - 1)
 			' Embedded quotes are removed before the path is wrapped in quotes, so paths with

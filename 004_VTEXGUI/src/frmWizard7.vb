@@ -15,7 +15,7 @@ Public Class frmWizard7
     End Sub
 
     Private Declare Function ReleaseCapture Lib "user32" () As Integer
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Object) As Integer
+    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Integer) As Integer
 
 #Region "Messy routine that makes Nonstandard Form Draggable"
     Private Sub Form_MouseMove(ByVal Button As Integer, ByVal Shift As Integer, ByVal X As Single, ByVal Y As Single)
@@ -56,38 +56,38 @@ Public Class frmWizard7
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
         Dim frm8 As New frmWizard9
 
-        mod_Declare.msPrevious = "frmWizard7"
+        _Module.msPrevious = "frmWizard7"
         'location of the tgas
         If chkDontCopySize.Checked = True Then
-            mod_Declare.mbDontCopySize = True
+            _Module.mbDontCopySize = True
         Else
-            mod_Declare.mbDontCopySize = False
+            _Module.mbDontCopySize = False
         End If
 
         ' An unticked folder is stored as "" so a path chosen on an earlier pass does not carry
         ' over.
         If chkUse.Checked = True Then
-            mod_Declare.msTgaLocation = Me.txtLTGA.Text
+            _Module.msTgaLocation = Me.txtLTGA.Text
         Else
-            mod_Declare.msTgaLocation = ""
+            _Module.msTgaLocation = ""
         End If
 
         If chkUse2.Checked = True Then
-            mod_Declare.msTgaLocation2 = Me.txtLTGA2.Text
+            _Module.msTgaLocation2 = Me.txtLTGA2.Text
         Else
-            mod_Declare.msTgaLocation2 = ""
+            _Module.msTgaLocation2 = ""
         End If
 
         If chkUse3.Checked = True Then
-            mod_Declare.msTgaLocation3 = Me.txtLTGA3.Text
+            _Module.msTgaLocation3 = Me.txtLTGA3.Text
         Else
-            mod_Declare.msTgaLocation3 = ""
+            _Module.msTgaLocation3 = ""
         End If
 
         If chkUse4.Checked = True Then
-            mod_Declare.msTgaLocation4 = Me.txtLTGA4.Text
+            _Module.msTgaLocation4 = Me.txtLTGA4.Text
         Else
-            mod_Declare.msTgaLocation4 = ""
+            _Module.msTgaLocation4 = ""
         End If
 
         Me.Close()
@@ -102,7 +102,7 @@ Public Class frmWizard7
     End Sub
 
     Private Sub radCopyOne_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        mod_Declare.mbCopyFolder = True
+        _Module.mbCopyFolder = True
     End Sub
 
     Private Sub btnOpenTga_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenTga.Click, btnOpenTga2.Click, btnOpenTga3.Click, btnOpenTga4.Click
@@ -122,12 +122,12 @@ Public Class frmWizard7
                 strPath = Me.txtLTGA4.Text
             End If
 
-            ' Finds the last backslash so the path can be cut back one level. For example,
+            ' Finds the last backslash (or slash) so the path can be cut back one level. For example,
             ' "C:\tga\set1" has its last "\" at 7, so Left keeps 6 characters and gives "C:\tga".
             ' A path ending in "\", like "C:\tga\", gives "C:\tga".
             For j = 1 To Len(strPath)
                 strLetter = Mid(strPath, j, 1)
-                If strLetter = "\" Then
+                If strLetter = "\" Or strLetter = "/" Then
                     Index = j
                 End If
             Next j
@@ -142,6 +142,28 @@ Public Class frmWizard7
             Shell("explorer.exe " & Chr(34) & strPath & Chr(34), AppWinStyle.MaximizedFocus)
         Catch
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Browses for one of the four folders, picked by the sender's Name as btnOpenTga_Click does.
+    ''' Cancel or an empty choice keeps the folder that was there.
+    ''' </summary>
+    Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim txtFolder As TextBox
+        If sender.name = "btnSearch" Then
+            txtFolder = Me.txtLTGA
+        ElseIf sender.name = "btnSearch2" Then
+            txtFolder = Me.txtLTGA2
+        ElseIf sender.name = "btnSearch3" Then
+            txtFolder = Me.txtLTGA3
+        Else
+            txtFolder = Me.txtLTGA4
+        End If
+
+        Dim Result As DialogResult = FolderBrowserDialog1.ShowDialog()
+        If Result = DialogResult.OK And FolderBrowserDialog1.SelectedPath <> "" Then
+            txtFolder.Text = FolderBrowserDialog1.SelectedPath
+        End If
     End Sub
 
     Private Sub chkUse_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkUse.CheckedChanged, chkUse2.CheckedChanged, chkUse3.CheckedChanged, chkUse4.CheckedChanged

@@ -3,7 +3,7 @@ Public Class frmWizardFinal
     Const HTCAPTION As Short = 2
     Const WM_NCLBUTTONDOWN As Short = &HA1
     Private Declare Function ReleaseCapture Lib "user32" () As Integer
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Object) As Integer
+    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Integer) As Integer
 
     Private Sub Form_MouseMove(ByVal Button As Integer, ByVal Shift As Integer, ByVal X As Single, ByVal Y As Single)
         ReleaseCapture()
@@ -83,11 +83,11 @@ Public Class frmWizardFinal
         sTgaDest = sTempDir & sTgaSource & "\materialsrc\" & sFolder
         sTgaNameWPath = msTgaLocation
         sShader = "LightmappedGeneric"
-        ' This keeps the position of the last backslash. When there is none, it stays 0 and the
+        ' This keeps the position of the last backslash (or slash). When there is none, it stays 0 and the
         ' whole string is used as the file name. For example, "C:\tex\wall.tga" gives "wall.tga".
         For i = 1 To Len(sTgaNameWPath)
             sOne = Mid(sTgaNameWPath, i, 1)
-            If sOne = "\" Then iWhereIsSlash = i
+            If sOne = "\" Or sOne = "/" Then iWhereIsSlash = i
         Next
 
         sTgaSource = Strings.Right(sTgaNameWPath, Len(sTgaNameWPath) - iWhereIsSlash)
@@ -227,6 +227,8 @@ Public Class frmWizardFinal
             Exit Sub
         End Try
         txtStatus.Text = txtStatus.Text & vbNewLine & "Operation successful!"
+        ' The next press of this button leaves the wizard for the main window.
+        btnNext.Text = "Finish"
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click

@@ -6,7 +6,7 @@ Public Class frmWizardGame
 
     '--> [Form Dragging Code]
     Private Declare Function ReleaseCapture Lib "user32" Alias "ReleaseCapture" () As Integer
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Object) As Integer
+    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Integer) As Integer
     Private Const HTCAPTION As Short = 2
     Private Const WM_NCLBUTTONDOWN As Short = &HA1S
     Private Sub Form_MouseMove(ByVal Button As Integer, ByVal Shift As Integer, ByVal X As Single, ByVal Y As Single)
