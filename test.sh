@@ -8,8 +8,10 @@ cd "$(dirname "$0")"
 packages=${NUGET_PACKAGES:-$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')}
 runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 total=0 bad=0 status=0
+# The tests write the registry (Mono keeps it in files): give them their own, not the user's.
+registry=$(mktemp -d)
 for dll in */tests/bin/Debug/net48/*.Tests.dll; do
-  log=$(MONO_IOMAP=all timeout 900 xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none 2>&1) || status=1
+  log=$(MONO_IOMAP=all MONO_REGISTRY_PATH="$registry/machine" HOME="$registry/home" timeout 900 xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none 2>&1) || status=1
   echo "$log"
   summary=$(echo "$log" | grep -E 'Total: [0-9]+' | tail -1)
   [ -n "$summary" ] || { status=1; bad=$((bad + 1)); continue; }
@@ -17,5 +19,6 @@ for dll in */tests/bin/Debug/net48/*.Tests.dll; do
   total=$((total + $(n Total) - $(n Skipped)))
   bad=$((bad + $(n Failed) + $(n Errors)))
 done
+rm -rf "$registry"
 echo "$((total - bad)) passed, $bad failed"
 exit $status
