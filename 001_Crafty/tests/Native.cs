@@ -1,0 +1,83 @@
+using System;
+using System.IO;
+using System.Reflection;
+using System.Reflection.Emit;
+using System.Windows.Forms;
+using Crafty.Configuration;
+using Crafty.FileSystem;
+
+/// <summary>
+/// The native objects Main builds, over a throw-away folder: a configuration, game info with two
+/// profiles, and a file system whose Steam folder is that folder and user "gordon".
+/// </summary>
+unsafe class Native : IDisposable
+{
+	public readonly string Folder = Path.Combine(Path.GetTempPath(), "crafty-" + Guid.NewGuid().ToString("N"));
+	public readonly CConfiguration* pConfiguration;
+	public readonly CGameInfo* pGameInfo;
+
+	public Native()
+	{
+		Directory.CreateDirectory(Folder);
+		pConfiguration = Module1.ConfigurationConstruct((CConfiguration*)Module1.@new((uint)sizeof(CConfiguration)));
+		Module1.pConfiguration = pConfiguration;
+		Module1.ConfigurationSetValue(pConfiguration, "Options", "SteamDirectory", Folder);
+		Module1.ConfigurationSetValue(pConfiguration, "Options", "SteamUserName", "gordon");
+		File.WriteAllLines(Path.Combine(Folder, "GameInfo.txt"), new[] { "# profiles", "Half-Life 2 = half-life 2/hl2", "", "Counter-Strike: Source = counter-strike source/cstrike" });
+		pGameInfo = Module1.GameInfoConstruct((CGameInfo*)Module1.@new((uint)sizeof(CGameInfo)));
+		Module1.GameInfoLoad(pGameInfo, Path.Combine(Folder, "GameInfo.txt"));
+	}
+
+	public string Game(string folder, params string[] files)
+	{
+		string root = Path.Combine(Folder, "SteamApps", "gordon", folder);
+		foreach (string file in files)
+		{
+			Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(root, file)));
+			File.WriteAllText(Path.Combine(root, file), file);
+		}
+		return root;
+	}
+
+	public void Dispose()
+	{
+		Module1.pConfiguration = null;
+		Module1.GameInfoDestruct(pGameInfo);
+		Module1.ConfigurationDestruct(pConfiguration);
+	}
+
+	public static object Get(object target, string name) =>
+		target.GetType().GetField(name, BindingFlags.Instance | BindingFlags.NonPublic).GetValue(target);
+
+	/// <summary>Reads a private pointer field (Mono's reflection cannot box one).</summary>
+	public static void* Pointer(object target, string name)
+	{
+		Type type = target.GetType();
+		DynamicMethod read = new DynamicMethod("Read" + name, typeof(IntPtr), new[] { typeof(object) }, type, true);
+		ILGenerator il = read.GetILGenerator();
+		il.Emit(OpCodes.Ldarg_0);
+		il.Emit(OpCodes.Castclass, type);
+		il.Emit(OpCodes.Ldfld, type.GetField(name, BindingFlags.Instance | BindingFlags.NonPublic));
+		il.Emit(OpCodes.Conv_I);
+		il.Emit(OpCodes.Ret);
+		return (void*)(IntPtr)read.Invoke(null, new[] { target });
+	}
+
+	public static object Call(object target, string name, params object[] args) =>
+		target.GetType().GetMethod(name, BindingFlags.Instance | BindingFlags.NonPublic).Invoke(target, args);
+
+	/// <summary>Runs the action, closing each modal window it opens; returns their captions.</summary>
+	public static string Answer(Action action)
+	{
+		string captions = "";
+		Timer timer = new Timer { Interval = 50 };
+		timer.Tick += delegate
+		{
+			foreach (Form open in Application.OpenForms)
+				if (open.Modal) { captions += open.Text + ";"; open.Close(); break; }
+		};
+		timer.Start();
+		try { action(); } finally { timer.Stop(); }
+		return captions;
+	}
+}
