@@ -13,13 +13,15 @@ namespace Crafty
   /// A window with a tree of files that it builds again, when shown or activated, whenever the
   /// active profile's folder has changed since it last built it.
   /// </summary>
-  public abstract class CBrowser : Form
+  public abstract unsafe class CBrowser : Form
   {
+    protected CFileSystem* pFileSystem;
     protected TreeView tvFiles;
     private string pShownRoot;
 
-    protected CBrowser(string pTitle, bool bShowInTaskbar)
+    internal CBrowser(string pTitle, CFileSystem* pFileSystem, bool bShowInTaskbar)
     {
+      this.pFileSystem = pFileSystem;
       this.tvFiles = new TreeView();
       this.tvFiles.Dock = DockStyle.Fill;
       this.Controls.Add((Control) this.tvFiles);
@@ -28,7 +30,10 @@ namespace Crafty
       this.Text = pTitle;
     }
 
-    protected abstract string GetRoot();
+    protected string GetRoot()
+    {
+      return global::Module1.FileSystemGetProfileRoot(this.pFileSystem);
+    }
 
     protected abstract TreeNode BuildTree();
 
@@ -77,17 +82,9 @@ namespace Crafty
   /// </summary>
   public unsafe class CFileSystemBrowser : CBrowser
   {
-    private CFileSystem* pFileSystem;
-
     internal CFileSystemBrowser(CConfiguration* pConfiguration, CGameInfo* pGameInfo, CFileSystem* pFileSystem, bool bShowInTaskbar)
-      : base("File System Browser", bShowInTaskbar)
+      : base("File System Browser", pFileSystem, bShowInTaskbar)
     {
-      this.pFileSystem = pFileSystem;
-    }
-
-    protected override string GetRoot()
-    {
-      return global::Module1.FileSystemGetProfileRoot(this.pFileSystem);
     }
 
     protected override TreeNode BuildTree()
@@ -150,19 +147,12 @@ namespace Crafty
   /// </summary>
   public unsafe class CMaterialBrowser : CBrowser
   {
-    private CFileSystem* pFileSystem;
     private CFileSystemBrowser pFileSystemBrowser;
 
     internal CMaterialBrowser(CConfiguration* pConfiguration, CGameInfo* pGameInfo, CFileSystem* pFileSystem, CFileSystemBrowser pFileSystemBrowser, bool bShowInTaskbar)
-      : base("Material Browser", bShowInTaskbar)
+      : base("Material Browser", pFileSystem, bShowInTaskbar)
     {
-      this.pFileSystem = pFileSystem;
       this.pFileSystemBrowser = pFileSystemBrowser;
-    }
-
-    protected override string GetRoot()
-    {
-      return global::Module1.FileSystemGetProfileRoot(this.pFileSystem);
     }
 
     protected override TreeNode BuildTree()
@@ -176,19 +166,12 @@ namespace Crafty
   /// </summary>
   public unsafe class CModelBrowser : CBrowser
   {
-    private CFileSystem* pFileSystem;
     private CFileSystemBrowser pFileSystemBrowser;
 
     internal CModelBrowser(CConfiguration* pConfiguration, CGameInfo* pGameInfo, CFileSystem* pFileSystem, CFileSystemBrowser pFileSystemBrowser, bool bShowInTaskbar)
-      : base("Model Browser", bShowInTaskbar)
+      : base("Model Browser", pFileSystem, bShowInTaskbar)
     {
-      this.pFileSystem = pFileSystem;
       this.pFileSystemBrowser = pFileSystemBrowser;
-    }
-
-    protected override string GetRoot()
-    {
-      return global::Module1.FileSystemGetProfileRoot(this.pFileSystem);
     }
 
     protected override TreeNode BuildTree()
