@@ -3,13 +3,14 @@
  * user32 ReleaseCapture and SendMessageA). Mono loads it through the <dllmap> entries in the
  * program's App.config.
  *
- * CopyFileA copies for real and honours bFailIfExists; like Windows it takes "\" as a path
- * separator. ReleaseCapture and SendMessageA stand in for the window manager: they accept the
- * caption-drag request and do nothing with it.
+ * CopyFileA copies a regular file for real and honours bFailIfExists; like Windows it takes "\"
+ * as a path separator. ReleaseCapture and SendMessageA stand in for the window manager: they
+ * accept the caption-drag request and do nothing with it.
  */
 #include <fcntl.h>
 #include <stdlib.h>
 #include <string.h>
+#include <sys/stat.h>
 #include <unistd.h>
 
 static char *unix_path(const char *path)
@@ -27,8 +28,10 @@ long CopyFileA(const char *existing_file, const char *new_file, int fail_if_exis
     char *from = unix_path(existing_file), *to = unix_path(new_file), buffer[65536];
     int in = -1, out = -1, ok = 0;
     ssize_t n = 0;
+    struct stat source;
 
-    in = open(from, O_RDONLY);
+    if (stat(from, &source) == 0 && S_ISREG(source.st_mode))
+        in = open(from, O_RDONLY);
     if (in >= 0)
         out = open(to, O_WRONLY | O_CREAT | O_TRUNC | (fail_if_exists ? O_EXCL : 0), 0644);
     if (out >= 0) {

@@ -337,10 +337,7 @@ Public Class frmVtexGui
             txtFolderTexture2 = txtFolderTexture.Text ' Doing some checks, if this happens, remove it, etc.
             For iLoopSort = 1 To Len(txtFolderTexture2)
                 schar = Mid(txtFolderTexture2, iLoopSort, 1) ' What the fuck do we split up the texture name into a character? Oh yeah! So fuckin we can check if it's NUMERIC, ALPHABETICAL, HYPHEN, SPACE, etc. If we have "~@@" in our texture name, VTEXGUI Will just be like WTF IS THIS???.
-                ' This filter does not keep hyphen and underscore, unlike the one in
-                ' btnMakeText_Click. So "a-b" opens folder "ab" here, while the texture is sorted
-                ' into "a-b".
-                If (Asc(schar) < 48 Or Asc(schar) > 57) And (Asc(schar) <= 64 Or Asc(schar) >= 91) And (Asc(schar) <= 96 Or Asc(schar) >= 123) Then ' Yup filter out all characters like ~,@,/ ETC And Also ALLOW Those Sweet Sweet Numerics.
+                If (Asc(schar) < 48 Or Asc(schar) > 57) And (Asc(schar) <= 64 Or Asc(schar) >= 91) And (Asc(schar) <= 96 Or Asc(schar) >= 123) And Asc(schar) <> 45 And Asc(schar) <> 95 Then ' Yup filter out all characters like ~,@,/ ETC And Also ALLOW Those Sweet Sweet Numerics.
                     Mid(txtFolderTexture2, iLoopSort, 1) = " " ' Replace Character with a blank
                 End If
                 If Asc(schar) = 32 Then ' If it a space, MIRCit NOW to a non-space.

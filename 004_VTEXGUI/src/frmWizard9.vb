@@ -54,27 +54,26 @@ Public Class frmWizard9
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        ' All four forms are built, but at most one is shown.
-        Dim frmWiz6 As New frmWizard6, _
-        frmWiz7 As New frmWizard7, _
-        frmWiz4 As New frmWizard4, _
-        frmWiz3 As New frmWizard3
         Me.Close()
         ' If msPrevious matches none of these names, this form closes and no step is shown.
         If msPrevious = "frmWizard6" Then
 
+            Dim frmWiz6 As New frmWizard6
             frmWiz6.Show()
 
         ElseIf msPrevious = "frmWizard7" Then
 
+            Dim frmWiz7 As New frmWizard7
             frmWiz7.Show()
 
         ElseIf msPrevious = "frmWizard4" Then
 
+            Dim frmWiz4 As New frmWizard4
             frmWiz4.Show()
 
         ElseIf msPrevious = "frmWizard3" Then
 
+            Dim frmWiz3 As New frmWizard3
             frmWiz3.Show()
 
         End If

@@ -144,9 +144,7 @@ Public Class frmWizardFinal
                     ext2 = Strings.Right(oFSO.Name, 3)
                     If ext2 = "tga" Then
                         ext2 = Strings.Left(oFSO.Name, Len(oFSO.Name) - 4)
-                        ' The two-argument File.Copy does not overwrite. If the target already
-                        ' exists it throws an IOException, and this branch has no Try around it.
-                        System.IO.File.Copy(sDEFile, sTargetLoc & oFSO.Name)
+                        System.IO.File.Copy(sDEFile, sTargetLoc & oFSO.Name, True)
                     End If
                 Next
                 txtStatus.Text = txtStatus.Text & vbNewLine & "The files have been copied succesfully"
@@ -191,7 +189,7 @@ Public Class frmWizardFinal
                                     ext = Strings.Left(oFSO.Name, Len(oFSO.Name) - 4)
                                     ' If one copy fails, control jumps to the Catch below and the
                                     ' remaining files in every folder are skipped.
-                                    System.IO.File.Copy(sDEFile, sTargetLoc2 & oFSO.Name)
+                                    System.IO.File.Copy(sDEFile, sTargetLoc2 & oFSO.Name, True)
                                 End If
                             Next
                         End If

@@ -34,11 +34,22 @@ Module FormDriver
         Return captions
     End Function
 
+    Private ReadOnly made As New List(Of String)
+
     Public Function TempFolder() As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "vtexgui-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
+        made.Add(folder)
         Return folder
     End Function
+
+    ''' <summary>Deletes the folders TempFolder made; each test class calls it when a test ends.</summary>
+    Public Sub DeleteTempFolders()
+        For Each folder As String In made
+            If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Next
+        made.Clear()
+    End Sub
 
     ''' <summary>Makes &lt;root&gt;/sourcesdk/bin with the stand-ins and returns &lt;root&gt;/sourcesdk_content.</summary>
     Public Function SdkContent() As String

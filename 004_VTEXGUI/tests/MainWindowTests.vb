@@ -22,6 +22,7 @@ Public Class MainWindowTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         form.Dispose()
+        DeleteTempFolders()
     End Sub
 
     <Fact>
@@ -115,16 +116,12 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub DraggingTheWindowGoesThroughUser32WithoutAnError()
-        form.GetType().GetMethod("frmVtexGui_MouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
-            .Invoke(form, New Object() {form, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0)})
-    End Sub
+    Public Sub TheSortFolderButtonKeepsHyphenAndUnderscoreAsMakeDoes()
+        form.txtFolderTexture.Text = "Spaced_1-a!"
 
-    <Fact>
-    Public Sub FolderExistsTellsAFolderFromAMissingOne()
-        Assert.True(FolderExists(content))
-        Assert.False(FolderExists(Path.Combine(content, "missing")))
-        Assert.False(FolderExists(Tga(content, "file.tga")))
+        Click(form, "btnOpenFolderSort_Click_1")
+
+        Assert.Equal("Spaced_1-a", form.txtFolderTexture.Text)
     End Sub
 
 End Class

@@ -18,6 +18,7 @@ Public Class WadConversionTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         form.Dispose()
+        DeleteTempFolders()
     End Sub
 
     <Fact>

@@ -21,6 +21,7 @@ Public Class WizardTests
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseAll()
         final.Dispose()
+        DeleteTempFolders()
     End Sub
 
     Private ReadOnly Property Dest As String
@@ -74,6 +75,42 @@ Public Class WizardTests
     End Sub
 
     <Fact>
+    Public Sub TheWizardFromWelcomeToCompileKeepsTheFolderModeAfterPreviousFromTheFolderName()
+        Dim art As String = TempFolder()
+        Tga(art, "wall.tga")
+        Dim welcome As New frmWizard1()
+        welcome.Show()
+        welcome.chkSkip.Checked = False
+        Click(welcome, "btnSkip_Click", welcome.btnNext)
+        Dim sdk As frmWizard2 = OpenForm(Of frmWizard2)()
+        sdk.txtLVtex.Text = content
+        Click(sdk, "btnNext_Click")
+        Dim game As frmWizardGame = OpenForm(Of frmWizardGame)()
+        game.cboGame.SelectedItem = "Half-Life 2"
+        Click(game, "btnNext_Click")
+        Dim copyStep As frmWizard3 = OpenForm(Of frmWizard3)()
+        copyStep.radCopyMultiple.Checked = True
+        Click(copyStep, "btnNext_Click")
+        Click(OpenForm(Of frmWizard5)(), "btnNext_Click")
+        OpenForm(Of frmWizard6)().txtLTGA.Text = art
+        Click(OpenForm(Of frmWizard6)(), "btnNext_Click")
+
+        Click(OpenForm(Of frmWizard9)(), "Button4_Click")
+        OpenForm(Of frmWizard6)().txtLTGA.Text = art
+        Click(OpenForm(Of frmWizard6)(), "btnNext_Click")
+        OpenForm(Of frmWizard9)().txtFolderName.Text = "Wiz Tex"
+        Click(OpenForm(Of frmWizard9)(), "btnNext_Click")
+        Click(OpenForm(Of frmWizard8)(), "btnNext_Click")
+        Dim compile As frmWizardFinal = OpenForm(Of frmWizardFinal)()
+        Click(compile, "btnNext_Click")
+
+        Assert.Equal(2, miCopyTga)
+        Assert.True(File.Exists(Path.Combine(Dest, "wall.tga")))
+        Assert.Contains("""" & content & "\hl2\materialsrc\WizTex\*.tga""", compile.txtStatus.Text)
+        Assert.EndsWith("Operation successful!", compile.txtStatus.Text)
+    End Sub
+
+    <Fact>
     Public Sub CompilingOneFileCopiesItRunsVtexAndOffersFinish()
         miCopyTga = 1
         msTgaLocation = Tga(TempFolder(), "wall.tga")
@@ -104,6 +141,24 @@ Public Class WizardTests
         Assert.Equal({"floor.tga", "wall.tga"}, Directory.GetFiles(Dest).Select(AddressOf Path.GetFileName).OrderBy(Function(f) f))
         Assert.Contains("""" & content & "\hl2\materialsrc\WizTex\*.tga""", final.txtStatus.Text)
         Assert.EndsWith("Operation successful!", final.txtStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CompilingTheSameFolderAgainOverwritesTheCopies()
+        Dim art As String = TempFolder()
+        Tga(art, "wall.tga")
+        miCopyTga = 2
+        mbCopyFolder = True
+        msTgaLocation = art
+        Click(final, "btnNext_Click")
+        File.WriteAllText(Path.Combine(art, "wall.tga"), "repainted")
+
+        Using again As New frmWizardFinal()
+            Click(again, "btnNext_Click")
+
+            Assert.Equal("repainted", File.ReadAllText(Path.Combine(Dest, "wall.tga")))
+            Assert.EndsWith("Operation successful!", again.txtStatus.Text)
+        End Using
     End Sub
 
     <Fact>
