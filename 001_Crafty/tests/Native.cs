@@ -13,7 +13,7 @@ using Crafty.FileSystem;
 unsafe class Native : IDisposable
 {
 	public readonly string Folder = Path.Combine(Path.GetTempPath(), "crafty-" + Guid.NewGuid().ToString("N"));
-	public readonly CConfiguration* pConfiguration;
+	public CConfiguration* pConfiguration;
 	public readonly CGameInfo* pGameInfo;
 
 	public Native()
@@ -26,6 +26,17 @@ unsafe class Native : IDisposable
 		File.WriteAllLines(Path.Combine(Folder, "GameInfo.txt"), new[] { "# profiles", "Half-Life 2 = half-life 2/hl2", "", "Counter-Strike: Source = counter-strike source/cstrike" });
 		pGameInfo = Module1.GameInfoConstruct((CGameInfo*)Module1.@new((uint)sizeof(CGameInfo)));
 		Module1.GameInfoLoad(pGameInfo, Path.Combine(Folder, "GameInfo.txt"));
+	}
+
+	/// <summary>Saves the configuration as Main does at exit and loads it into a new one, as at a start.</summary>
+	public void Restart()
+	{
+		string file = Path.Combine(Folder, "Crafty.cfg");
+		Module1.ConfigurationSave(pConfiguration, file);
+		Module1.ConfigurationDestruct(pConfiguration);
+		pConfiguration = Module1.ConfigurationConstruct((CConfiguration*)Module1.@new((uint)sizeof(CConfiguration)));
+		Module1.ConfigurationLoad(pConfiguration, file);
+		Module1.pConfiguration = pConfiguration;
 	}
 
 	public string Game(string folder, params string[] files)
@@ -66,18 +77,28 @@ unsafe class Native : IDisposable
 	public static object Call(object target, string name, params object[] args) =>
 		target.GetType().GetMethod(name, BindingFlags.Instance | BindingFlags.NonPublic).Invoke(target, args);
 
-	/// <summary>Runs the action, closing each modal window it opens; returns their captions.</summary>
-	public static string Answer(Action action)
+	/// <summary>
+	/// Runs the action, answering each modal window it opens with the reply (closing it if none);
+	/// returns their captions.
+	/// </summary>
+	public static string Answer(Action action, Action<Form> reply = null)
 	{
 		string captions = "";
 		Timer timer = new Timer { Interval = 50 };
 		timer.Tick += delegate
 		{
 			foreach (Form open in Application.OpenForms)
-				if (open.Modal) { captions += open.Text + ";"; open.Close(); break; }
+				if (open.Modal && open.Visible) { captions += open.Text + ";"; (reply ?? (form => form.Close()))(open); break; }
 		};
 		timer.Start();
 		try { action(); } finally { timer.Stop(); }
 		return captions;
 	}
+
+	/// <summary>A reply that types the file name into Mono's file dialog and presses Open or Save.</summary>
+	public static Action<Form> FileName(FileDialog dialog, string file) => delegate
+	{
+		((ComboBox)typeof(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(dialog)).Text = file;
+		((Button)typeof(FileDialog).GetField("openSaveButton", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(dialog)).PerformClick();
+	};
 }

@@ -10,8 +10,8 @@ using Crafty.Miscellaneous;
 namespace Crafty
 {
   /// <summary>
-  /// A window with a tree of files that it builds again, when shown or activated, whenever the
-  /// active profile's folder has changed since it last built it.
+  /// A window with a tree of files that it builds again, when shown or activated or in the
+  /// viewer's idle pass, whenever the active profile's folder has changed since it last built it.
   /// </summary>
   public abstract unsafe class CBrowser : Form
   {
@@ -50,7 +50,7 @@ namespace Crafty
       this.RefreshTree();
     }
 
-    private void RefreshTree()
+    internal void RefreshTree()
     {
       if (this.GetRoot() == this.pShownRoot)
         return;

@@ -99,7 +99,8 @@ namespace Crafty
 
     /// <summary>
     /// One pass of the render loop, while the engine is started and its loop runs; ExitRenderLoop
-    /// clears byte 17 to stop it. The mutexes are taken in ExitRenderLoop's order.
+    /// clears byte 17 to stop it. The mutexes are taken in ExitRenderLoop's order. The shown
+    /// browsers then follow a change of the profile or the Steam folder.
     /// </summary>
     private unsafe void CObjectViewer_OnApplicationIdle(object sender, EventArgs e)
     {
@@ -110,6 +111,11 @@ namespace Crafty
         global::Module1.RenderEngine(pEngine);
       this.pEngineMutex.ReleaseMutex();
       this.pRenderLoopMutex.ReleaseMutex();
+      foreach (CBrowser pBrowser in new CBrowser[] { this.pFileSystemBrowser, this.pMaterialBrowser, this.pModelBrowser })
+      {
+        if (pBrowser.Visible)
+          pBrowser.RefreshTree();
+      }
     }
 
     /// <summary>
