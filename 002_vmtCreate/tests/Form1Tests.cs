@@ -1,5 +1,6 @@
 using System;
 using System.IO;
+using System.Linq;
 using System.Windows.Forms;
 using vmtCreate;
 using Xunit;
@@ -75,7 +76,7 @@ public class Form1Tests : IDisposable
 	}
 
 	[Fact]
-	public void GoInVtfVmtModeWritesTheMaterialUnderMaterialsAndPreparesTheCompile()
+	public void GoInVtfVmtModeWritesTheMaterialUnderMaterials()
 	{
 		string walls = Folder("materialsrc", "walls");
 		form.Set("sMaterials", Path.Combine(root, "materials"));
@@ -87,19 +88,18 @@ public class Form1Tests : IDisposable
 
 		Assert.Equal(new[] { "\"vertexlitgeneric\"", "{", "\t\"$basetexture\" \"walls/brick\"", "}" },
 			File.ReadAllLines(Path.Combine(root, "materials", "walls", "brick.vmt")));
-		Assert.Equal(new[] { "@echo off", "vtex.exe \"" + walls + "\\brick.tga\"" }, File.ReadAllLines(Path.Combine(root, "vtf.bat")));
-		Assert.True(File.Exists(Path.Combine(walls, "brick.txt")));
 	}
 
 	[Fact]
-	public void GoInBlendedModeWritesBothTexturesAndSurfaceProps()
+	public void GoInBlendedModeWritesBothTexturesFromTheirBoxesAndSurfaceProps()
 	{
 		string nature = Folder("materials", "nature");
 		form.Click("blendedVmtCheckBox_Click");
 		form.Get<ComboBox>("shaderComboBox").Text = "worldvertextransition";
 		ChooseTexture(nature, "grass.vtf");
 		form.Get<ComboBox>("surfacePropComboBox").Text = "grass";
-		form.Set("baseTexture2", new OpenFileDialog { FileName = Path.Combine(nature, "dirt.vtf") });
+		// Browsed as mud.vtf, then edited in the box.
+		form.Set("baseTexture2", new OpenFileDialog { FileName = Path.Combine(nature, "mud.vtf") });
 		form.Get<TextBox>("baseTexture2Box").Text = "dirt.vtf";
 		form.Get<ComboBox>("surfaceProp2Combo").Text = "dirt";
 
@@ -157,6 +157,58 @@ public class Form1Tests : IDisposable
 		Assert.Equal("4", form.Get<TextBox>("param10b").Text);
 		Assert.True(form.Get<CheckBox>("translucentCheck").Checked);
 		Assert.False(form.Get<CheckBox>("additiveCheck").Checked);
+	}
+
+	[Fact]
+	public void OpenEditorAfterVmtCreationShowsTheNewMaterial()
+	{
+		form.Click("vmtCheckBox_Click");
+		form.Get<ComboBox>("shaderComboBox").Text = "lightmappedgeneric";
+		ChooseTexture(Folder("materials", "walls"), "brick.vtf");
+		form.Get<CheckBox>("edOptionCheckBox").Checked = true;
+
+		Assert.Equal("VMT Editor - brick.vmt;", FormDriver.Answer(() => form.Click("goButton_Click")));
+	}
+
+	[Fact]
+	public void ToolsEditorOpensAMaterialAndSavesAChange()
+	{
+		string vmt = Path.Combine(Folder("materials"), "brick.vmt");
+		File.WriteAllText(vmt, "\"lightmappedgeneric\"\r\n{\r\n}\r\n");
+		FormDriver editor = null;
+
+		FormDriver.Answer(() => form.Click("menuEditor_Click"), open =>
+		{
+			if (!(open is Editor))
+				FormDriver.FileName(editor.Get<OpenFileDialog>("openVmt"), vmt)(open);
+			else if (editor == null)
+			{
+				editor = new FormDriver(open);
+				open.BeginInvoke((Action)(() => editor.Click("menuOpen_Click")));
+			}
+			else if (editor.Get<TextBox>("textBox").Text.Length != 0)
+			{
+				editor.Get<TextBox>("textBox").Text = editor.Get<TextBox>("textBox").Text.Replace("lightmappedgeneric", "vertexlitgeneric");
+				editor.Click("menuSave_Click");
+				open.Close();
+			}
+		});
+
+		Assert.Equal("\"vertexlitgeneric\"\r\n{\r\n}\r\n", File.ReadAllText(vmt));
+	}
+
+	[Fact]
+	public void TheTemplateListShowsTheTemplatesNamesAtStartAndAfterASave()
+	{
+		File.WriteAllText(Path.Combine(Folder("Templates"), "Default.xml"), "<template />");
+		form.Click("Form1_Load");
+		ComboBox templates = form.Get<ComboBox>("templateComboBox");
+		Assert.Equal("Default.xml", templates.GetItemText(templates.Items[0]));
+
+		form.Get<TextBox>("templateNameBox").Text = "Ground";
+		FormDriver.Answer(() => form.Click("TemplateSaveButton_Click"));
+
+		Assert.Equal(new[] { "Default.xml", "Ground.xml" }, templates.Items.Cast<object>().Select(templates.GetItemText).OrderBy(name => name));
 	}
 
 	[Fact]

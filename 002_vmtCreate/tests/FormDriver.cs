@@ -24,20 +24,34 @@ class FormDriver : IDisposable
 
 	public void Click(string handler) => Call(handler, Form, EventArgs.Empty);
 
-	/// <summary>Runs the action, closing each modal window it opens; returns their captions.</summary>
-	public static string Answer(Action action)
+	/// <summary>
+	/// Runs the action, answering the topmost modal window it opens with the reply (closing it if
+	/// none) at each tick; returns their captions.
+	/// </summary>
+	public static string Answer(Action action, Action<Form> reply = null)
 	{
 		string captions = "";
 		Timer timer = new Timer { Interval = 50 };
 		timer.Tick += delegate
 		{
+			Form top = null;
 			foreach (Form open in Application.OpenForms)
-				if (open.Modal) { captions += open.Text + ";"; open.Close(); break; }
+				if (open.Modal && open.Visible) top = open;
+			if (top == null) return;
+			captions += top.Text + ";";
+			(reply ?? (form => form.Close()))(top);
 		};
 		timer.Start();
 		try { action(); } finally { timer.Stop(); }
 		return captions;
 	}
+
+	/// <summary>A reply that types the file name into Mono's file dialog and presses Open or Save.</summary>
+	public static Action<Form> FileName(FileDialog dialog, string file) => delegate
+	{
+		((ComboBox)typeof(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(dialog)).Text = file;
+		((Button)typeof(FileDialog).GetField("openSaveButton", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(dialog)).PerformClick();
+	};
 
 	public static string TempFolder()
 	{

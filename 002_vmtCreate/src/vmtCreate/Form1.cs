@@ -19,6 +19,7 @@ namespace vmtCreate
             {
                 System.IO.DirectoryInfo dirInfo = new System.IO.DirectoryInfo(@"Templates");
                 templates = dirInfo.GetFiles();
+                templateComboBox.DisplayMember = "Name";
                 templateComboBox.Items.AddRange(templates);
             }
             catch (System.Exception xcp)
@@ -122,9 +123,9 @@ namespace vmtCreate
                 vmt.SetBaseTexture(NewFilePath(texturePath));
                 if (blendedVmtCheckBox.CheckState == System.Windows.Forms.CheckState.Checked)
                 {
-                    if (baseTexture2 != null && baseTexture2Box.Text.Length != 0)
+                    if (baseTexture2Box.Text.Length != 0)
                     {
-                        vmt.SetBaseTexture2(NewFilePath(baseTexture2.FileName));
+                        vmt.SetBaseTexture2(NewFilePath(this.compileDir + @"\" + baseTexture2Box.Text));
                     }
                     vmt.SetSurfaceProp2(surfaceProp2Combo.Text);
                     vmt.WriteBlendedVMT(vmtPath);
