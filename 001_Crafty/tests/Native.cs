@@ -55,6 +55,7 @@ unsafe class Native : IDisposable
 		Module1.pConfiguration = null;
 		Module1.GameInfoDestruct(pGameInfo);
 		Module1.ConfigurationDestruct(pConfiguration);
+		Directory.Delete(Folder, true);
 	}
 
 	public static object Get(object target, string name) =>

@@ -18,6 +18,7 @@ public class Form1Tests : IDisposable
 	{
 		Directory.SetCurrentDirectory(cwd);
 		form.Dispose();
+		Directory.Delete(root, true);
 	}
 
 	string Folder(params string[] parts)

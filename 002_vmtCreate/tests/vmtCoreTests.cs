@@ -5,9 +5,11 @@ public class vmtCoreTests
 {
 	static string[] Write(vmtCore vmt)
 	{
-		string path = Path.Combine(FormDriver.TempFolder(), "test.vmt");
+		string folder = FormDriver.TempFolder(), path = Path.Combine(folder, "test.vmt");
 		vmt.WriteVMT(path);
-		return File.ReadAllLines(path);
+		string[] lines = File.ReadAllLines(path);
+		Directory.Delete(folder, true);
+		return lines;
 	}
 
 	[Fact]
