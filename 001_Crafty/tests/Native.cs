@@ -79,8 +79,8 @@ unsafe class Native : IDisposable
 		target.GetType().GetMethod(name, BindingFlags.Instance | BindingFlags.NonPublic).Invoke(target, args);
 
 	/// <summary>
-	/// Runs the action, answering each modal window it opens with the reply (closing it if none);
-	/// returns their captions.
+	/// Runs the action, answering the topmost modal window it opens with the reply (closing it if
+	/// none) at each tick; returns their captions.
 	/// </summary>
 	public static string Answer(Action action, Action<Form> reply = null)
 	{
@@ -88,8 +88,12 @@ unsafe class Native : IDisposable
 		Timer timer = new Timer { Interval = 50 };
 		timer.Tick += delegate
 		{
+			Form top = null;
 			foreach (Form open in Application.OpenForms)
-				if (open.Modal && open.Visible) { captions += open.Text + ";"; (reply ?? (form => form.Close()))(open); break; }
+				if (open.Modal && open.Visible) top = open;
+			if (top == null) return;
+			captions += top.Text + ";";
+			(reply ?? (form => form.Close()))(top);
 		};
 		timer.Start();
 		try { action(); } finally { timer.Stop(); }

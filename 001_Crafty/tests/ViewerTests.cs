@@ -83,10 +83,7 @@ public unsafe class ViewerTests : IDisposable
 	[Fact]
 	public void OpeningAFileShowsItEnablesExportAndOverlayAndListsItInRecentFiles()
 	{
-		string file = Path.Combine(native.Game("half-life 2/hl2", "maps/d1_town.bsp"), "maps", "d1_town.bsp");
-		Load();
-
-		Native.Call(viewer, "OpenFile", file);
+		string file = OpenGameFile("maps/d1_town.bsp");
 
 		Assert.Equal(file, ((ToolStripStatusLabel)Native.Get(viewer, "lblFilename")).Text);
 		Assert.True(Item("btnExport").Enabled);
@@ -193,9 +190,7 @@ public unsafe class ViewerTests : IDisposable
 	[Fact]
 	public void AFileThatCannotBeReadGivesAMessageAndChangesNothing()
 	{
-		string file = Path.Combine(native.Game("half-life 2/hl2", "maps/d1_town.bsp"), "maps", "d1_town.bsp");
-		Load();
-		Native.Call(viewer, "OpenFile", file);
+		string file = OpenGameFile("maps/d1_town.bsp");
 
 		Assert.Equal("Open File;", Native.Answer(() => Native.Call(viewer, "OpenFile", file + ".missing")));
 
