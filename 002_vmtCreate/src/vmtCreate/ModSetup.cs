@@ -178,10 +178,10 @@ namespace vmtCreate {
 
 			string curDir = Directory.GetCurrentDirectory();
 
-			openMatSrc.ShowDialog();
-			// The result of ShowDialog is not checked, so pressing Cancel still copies
-			// SelectedPath into the box, which may be empty or the previous choice.
-			materialSrcDirBox.Text	= openMatSrc.SelectedPath;
+			// SelectedPath is copied into the box only when the dialog is confirmed,
+			// so pressing Cancel keeps whatever the box already holds.
+			if(openMatSrc.ShowDialog() == DialogResult.OK)
+				materialSrcDirBox.Text	= openMatSrc.SelectedPath;
 
 			Directory.SetCurrentDirectory(curDir);
 		}
@@ -194,8 +194,8 @@ namespace vmtCreate {
 
 			string curDir = Directory.GetCurrentDirectory();
 
-			openMat.ShowDialog();
-			materialsDirBox.Text	= openMat.SelectedPath;
+			if(openMat.ShowDialog() == DialogResult.OK)
+				materialsDirBox.Text	= openMat.SelectedPath;
 
 			Directory.SetCurrentDirectory(curDir);
 		}
