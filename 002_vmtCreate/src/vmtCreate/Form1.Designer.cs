@@ -2719,14 +2719,14 @@ namespace vmtCreate
                 baseTexture.InitialDirectory = sMaterialSrc;
                 baseTexture.Filter = "TGA Files (*.tga)|*.tga";
             }
-            baseTexture.ShowDialog();
-            // The Windows dialog moves the current directory to the chosen file's folder, which
-            // compileDir takes; Mono's does not, so the move is made here.
-            if (baseTexture.FileName.Length != 0) System.IO.Directory.SetCurrentDirectory(System.IO.Path.GetDirectoryName(baseTexture.FileName));
-            this.compileDir = System.IO.Directory.GetCurrentDirectory();
-            string newbasetex;
-            newbasetex = System.IO.Path.GetFileName(baseTexture.FileName);
-            baseTextureBox.Text = newbasetex;
+            if (baseTexture.ShowDialog() == System.Windows.Forms.DialogResult.OK)
+            {
+                // The Windows dialog moves the current directory to the chosen file's folder, which
+                // compileDir takes; Mono's does not, so the move is made here.
+                System.IO.Directory.SetCurrentDirectory(System.IO.Path.GetDirectoryName(baseTexture.FileName));
+                this.compileDir = System.IO.Directory.GetCurrentDirectory();
+                baseTextureBox.Text = System.IO.Path.GetFileName(baseTexture.FileName);
+            }
             System.IO.Directory.SetCurrentDirectory(curDir);
         }
 
@@ -2736,9 +2736,8 @@ namespace vmtCreate
             file1 = new System.Windows.Forms.OpenFileDialog();
             file1.Filter = "VTF Files (*.vtf)|*.vtf";
             file1.InitialDirectory = this.sMaterials;
-            file1.ShowDialog();
-            string newPath = NewFilePath(file1.FileName);
-            param1b.Text = newPath;
+            if (file1.ShowDialog() == System.Windows.Forms.DialogResult.OK)
+                param1b.Text = NewFilePath(file1.FileName);
             System.IO.Directory.SetCurrentDirectory(curDir);
         }
 
@@ -2748,9 +2747,8 @@ namespace vmtCreate
             file2 = new System.Windows.Forms.OpenFileDialog();
             file2.Filter = "VTF Files (*.vtf)|*.vtf";
             file2.InitialDirectory = this.sMaterials;
-            file2.ShowDialog();
-            string newPath = NewFilePath(file2.FileName);
-            param2b.Text = newPath;
+            if (file2.ShowDialog() == System.Windows.Forms.DialogResult.OK)
+                param2b.Text = NewFilePath(file2.FileName);
             System.IO.Directory.SetCurrentDirectory(curDir);
         }
 
@@ -2760,9 +2758,8 @@ namespace vmtCreate
             file3 = new System.Windows.Forms.OpenFileDialog();
             file3.Filter = "VTF Files (*.vtf)|*.vtf";
             file3.InitialDirectory = this.sMaterials;
-            file3.ShowDialog();
-            string newPath = NewFilePath(file3.FileName);
-            param3b.Text = newPath;
+            if (file3.ShowDialog() == System.Windows.Forms.DialogResult.OK)
+                param3b.Text = NewFilePath(file3.FileName);
             System.IO.Directory.SetCurrentDirectory(curDir);
         }
 
@@ -2772,9 +2769,8 @@ namespace vmtCreate
             file4 = new System.Windows.Forms.OpenFileDialog();
             file4.Filter = "VTF Files (*.vtf)|*.vtf";
             file4.InitialDirectory = this.sMaterials;
-            file4.ShowDialog();
-            string newPath = NewFilePath(file4.FileName);
-            param4b.Text = newPath;
+            if (file4.ShowDialog() == System.Windows.Forms.DialogResult.OK)
+                param4b.Text = NewFilePath(file4.FileName);
             System.IO.Directory.SetCurrentDirectory(curDir);
         }
 
@@ -2784,9 +2780,8 @@ namespace vmtCreate
             file5 = new System.Windows.Forms.OpenFileDialog();
             file5.Filter = "VTF Files (*.vtf)|*.vtf";
             file5.InitialDirectory = this.sMaterials;
-            file5.ShowDialog();
-            string newPath = NewFilePath(file5.FileName);
-            param5b.Text = newPath;
+            if (file5.ShowDialog() == System.Windows.Forms.DialogResult.OK)
+                param5b.Text = NewFilePath(file5.FileName);
             System.IO.Directory.SetCurrentDirectory(curDir);
         }
 
@@ -2796,9 +2791,8 @@ namespace vmtCreate
             file6 = new System.Windows.Forms.OpenFileDialog();
             file6.Filter = "VTF Files (*.vtf)|*.vtf";
             file6.InitialDirectory = this.sMaterials;
-            file6.ShowDialog();
-            string newPath = NewFilePath(file6.FileName);
-            param6b.Text = newPath;
+            if (file6.ShowDialog() == System.Windows.Forms.DialogResult.OK)
+                param6b.Text = NewFilePath(file6.FileName);
             System.IO.Directory.SetCurrentDirectory(curDir);
         }
 
@@ -2808,9 +2802,8 @@ namespace vmtCreate
             file7 = new System.Windows.Forms.OpenFileDialog();
             file7.Filter = "VTF Files (*.vtf)|*.vtf";
             file7.InitialDirectory = this.sMaterials;
-            file7.ShowDialog();
-            string newPath = NewFilePath(file7.FileName);
-            param7b.Text = newPath;
+            if (file7.ShowDialog() == System.Windows.Forms.DialogResult.OK)
+                param7b.Text = NewFilePath(file7.FileName);
             System.IO.Directory.SetCurrentDirectory(curDir);
         }
 
@@ -2820,9 +2813,8 @@ namespace vmtCreate
             file8 = new System.Windows.Forms.OpenFileDialog();
             file8.Filter = "VTF Files (*.vtf)|*.vtf";
             file8.InitialDirectory = this.sMaterials;
-            file8.ShowDialog();
-            string newPath = NewFilePath(file8.FileName);
-            param8b.Text = newPath;
+            if (file8.ShowDialog() == System.Windows.Forms.DialogResult.OK)
+                param8b.Text = NewFilePath(file8.FileName);
             System.IO.Directory.SetCurrentDirectory(curDir);
         }
 
@@ -2832,9 +2824,8 @@ namespace vmtCreate
             file9 = new System.Windows.Forms.OpenFileDialog();
             file9.Filter = "VTF Files (*.vtf)|*.vtf";
             file9.InitialDirectory = this.sMaterials;
-            file9.ShowDialog();
-            string newPath = NewFilePath(file9.FileName);
-            param9b.Text = newPath;
+            if (file9.ShowDialog() == System.Windows.Forms.DialogResult.OK)
+                param9b.Text = NewFilePath(file9.FileName);
             System.IO.Directory.SetCurrentDirectory(curDir);
         }
 
@@ -2844,9 +2835,8 @@ namespace vmtCreate
             file10 = new System.Windows.Forms.OpenFileDialog();
             file10.Filter = "VTF Files (*.vtf)|*.vtf";
             file10.InitialDirectory = this.sMaterials;
-            file10.ShowDialog();
-            string newPath = NewFilePath(file10.FileName);
-            param10b.Text = newPath;
+            if (file10.ShowDialog() == System.Windows.Forms.DialogResult.OK)
+                param10b.Text = NewFilePath(file10.FileName);
             System.IO.Directory.SetCurrentDirectory(curDir);
         }
 
@@ -2879,10 +2869,8 @@ namespace vmtCreate
                 baseTexture2.InitialDirectory = sMaterialSrc;
                 baseTexture2.Filter = "TGA Files (*.tga)|*.tga";
             }
-            baseTexture2.ShowDialog();
-            string newbasetex;
-            newbasetex = System.IO.Path.GetFileName(baseTexture2.FileName);
-            baseTexture2Box.Text = newbasetex;
+            if (baseTexture2.ShowDialog() == System.Windows.Forms.DialogResult.OK)
+                baseTexture2Box.Text = System.IO.Path.GetFileName(baseTexture2.FileName);
             System.IO.Directory.SetCurrentDirectory(curDir);
         }
 
