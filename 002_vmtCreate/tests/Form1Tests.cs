@@ -223,6 +223,9 @@ public class Form1Tests : IDisposable
 			{
 				setup.Get<TextBox>("materialSrcDirBox").Text = Path.Combine(root, "materialsrc");
 				setup.Get<TextBox>("materialsDirBox").Text = Path.Combine(root, "materials");
+				// Folder browses that are cancelled keep the typed folders.
+				FormDriver.Answer(() => setup.Click("materialSrcButton_Click"));
+				FormDriver.Answer(() => setup.Click("materialsButton_Click"));
 				setup.Click("okButton_Click");
 			}
 			form.Click("Form1_Load");
