@@ -161,7 +161,19 @@ End Sub
 
         Catch
 
+            Timer1.Enabled = False
             MessageBox.Show("An error has occured while attempting to read the registry. VtexGUI will stay opened but it might not fully work.", "Registry Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+            Dim frmWizard1 As New VTEXGUI.frmWizard1
+            Me.Hide()
+            frmWizard1.Show()
+
+        Finally
+
+            If newkey IsNot Nothing Then newkey.Close()
+            If key IsNot Nothing Then key.Close()
+            newkey = Nothing
+            key = Nothing
 
         End Try
 
