@@ -72,7 +72,7 @@ Partial Class frmWadConversion
         '
         'OpenFileDialog1
         '
-        Me.OpenFileDialog1.DefaultExt = "tga"
+        Me.OpenFileDialog1.DefaultExt = "wad"
         Me.OpenFileDialog1.Filter = "WAD Files  (*.wad) | *.wad"
         Me.OpenFileDialog1.Title = "Select a WAD file"
         '
