@@ -10,7 +10,7 @@ Partial Public Class frmWadConversion
         AddHandler btnSearch1.Click, AddressOf btnSearch1_Click
     End Sub
 
-    Private Declare Function CopyFile Lib "kernel32" Alias "CopyFileA" (ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal bFailIfExists As Long) As Long
+    Private Declare Function CopyFile Lib "kernel32" Alias "CopyFileA" (ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal bFailIfExists As Integer) As Integer
     Const HTCAPTION As Short = 2
     Const WM_NCLBUTTONDOWN As Short = &HA1s
     Private Declare Function ReleaseCapture Lib "user32" () As Integer
@@ -88,6 +88,10 @@ Partial Public Class frmWadConversion
             strFilename = txtLVtex.Text
         End If
 
+        If Len(strFilename) < 18 Then
+            MessageBox.Show("You must set the path to the sourcesdk_content folder.", "http://www.halflife2.net")
+            Exit Sub
+        End If
         strBaseDir = Microsoft.VisualBasic.Left(strFilename, Len(strFilename) - 18) & strGame
         strBaseDirCode = Chr(34) & Microsoft.VisualBasic.Left(strFilename, Len(strFilename) - 18) & strGame & Chr(34)
         strXWAD = Chr(34) & Microsoft.VisualBasic.Left(strFilename, Len(strFilename) - 18) & "sourcesdk\bin\xwad.exe" & Chr(34)
@@ -109,9 +113,9 @@ Partial Public Class frmWadConversion
             txtStatus.Text = txtStatus.Text & vbCrLf & strXWAD & " -BaseDir " & strBaseDirCode & " -WadFile " & strFileNameCode
             ' Lets the status text repaint before Shell blocks the UI thread.
             Application.DoEvents()
-            ' With Wait True and an 8000 ms timeout, Shell returns after 8 seconds even if xwad is
-            ' still running, so the copy below may see only part of its output.
-            Shell(strXWAD & " -BaseDir " & strBaseDirCode & " -WadFile " & strFileNameCode & " -quiet", AppWinStyle.NormalFocus, True, 8000)
+            ' With Wait True and no timeout, Shell returns only after xwad has finished, so the copy
+            ' below sees all of its output.
+            Shell(strXWAD & " -BaseDir " & strBaseDirCode & " -WadFile " & strFileNameCode & " -quiet", AppWinStyle.NormalFocus, True, -1)
             Application.DoEvents()
             txtStatus.Text = txtStatus.Text & vbCrLf & "Copying TGA files "
             Application.DoEvents()
