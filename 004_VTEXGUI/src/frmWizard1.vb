@@ -68,10 +68,16 @@ Public Class frmWizard1
 
         ' The key is opened writable so that CreateSubKey can open or create VtexGui; the flag is
         ' stored as the string "1" or "0".
-        objSkip = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software", True)
-        objSkipPath = objSkip.CreateSubKey("VtexGui")
-        objSkipPath.SetValue("SkipWizard", strSkip)
-        objSkipPath.Close()
+        Try
+            objSkip = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software", True)
+            objSkipPath = objSkip.CreateSubKey("VtexGui")
+            objSkipPath.SetValue("SkipWizard", strSkip)
+            objSkipPath.Close()
+        Catch ex As UnauthorizedAccessException
+        Catch ex As System.Security.SecurityException
+        Finally
+            If objSkip IsNot Nothing Then objSkip.Close()
+        End Try
 
         Me.Close()
 
