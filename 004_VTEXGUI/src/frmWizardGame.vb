@@ -91,10 +91,9 @@ Public Class frmWizardGame
         End If
 
 
-        ' Drops the last 18 characters of the raw SDK path, not the normalised one, so a trailing
-        ' backslash shifts the cut by one. A 40-character path keeps its first 22. A path shorter
-        ' than 18 characters makes Strings.Left throw.
-        GameTextures = Strings.Left(msWizSourceSDKPath, Len(msWizSourceSDKPath) - 18)
+        ' Drops the last folder of the normalised SDK path, leaving the parent folder without a
+        ' trailing backslash. A path with no parent folder gives an empty string.
+        GameTextures = Strings.Left(GamePathBase, Math.Max(0, InStrRev(Strings.Left(GamePathBase, Len(GamePathBase) - 1), "\") - 1))
 
         GameTexturesBase = GamePathBase + GameBase + "\"
 
