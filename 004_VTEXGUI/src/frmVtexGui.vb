@@ -78,7 +78,7 @@ Public Class frmVtexGui
         ' above is added. So the path must end in sourcesdk_content. For example,
         ' "C:\SDK\sourcesdk_content\" becomes "C:\SDK\" plus "sourcesdk\bin\vtex.exe". The
         ' UseSourceSDK button builds a path of this shape.
-        sVtex_exe_loc = Microsoft.VisualBasic.Left(sLVtex, Len(sLVtex) - 18) & "sourcesdk\bin\vtex.exe" ' Removing the "_content" characters from txtLVtex. So we can find the path of our vtex.exe
+        sVtex_exe_loc = Microsoft.VisualBasic.Left(sLVtex, Math.Max(0, Len(sLVtex) - 18)) & "sourcesdk\bin\vtex.exe" ' Removing the "_content" characters from txtLVtex. So we can find the path of our vtex.exe
         ' For example, "C:\SDK\sourcesdk_content\" + "hl2" + "\materialsrc\" + "TextureTest\"
         ' gives "C:\SDK\sourcesdk_content\hl2\materialsrc\TextureTest\".
         sTga_sortto = sLVtex & sVtex_exe & "\materialsrc\" & txtFolderTexture2 ' Create Sort Path. The TGA will be then copied to this path. If you dont want to use VTEXGUI temporary copy function.

@@ -77,9 +77,9 @@ Public Class frmWizardFinal
         End If
 
         ' This drops the last 18 characters of the SDK path, counting the backslash added above,
-        ' and puts the vtex path in their place. The SDK path must therefore be at least 18
-        ' characters long, or Strings.Left throws.
-        sVtexLoc = Strings.Left(sTempDir, Len(sTempDir) - 18) & "sourcesdk\bin\vtex.exe"
+        ' and puts the vtex path in their place. A path shorter than 18 characters leaves only the
+        ' relative vtex path, which the Shell below reports as invalid.
+        sVtexLoc = Strings.Left(sTempDir, Math.Max(0, Len(sTempDir) - 18)) & "sourcesdk\bin\vtex.exe"
         sTgaDest = sTempDir & sTgaSource & "\materialsrc\" & sFolder
         sTgaNameWPath = msTgaLocation
         sShader = "LightmappedGeneric"
