@@ -41,6 +41,8 @@ Public Class WadConversionTests
         form.txtWad.Text = "/maps/city.wad"
         form.txtLVtex.Text = " "
         Assert.Equal("http://www.halflife2.net;", Answer(Sub() Click(form, "btnNext_Click")))
+        form.txtLVtex.Text = "D:\sdk"
+        Assert.Equal("http://www.halflife2.net;", Answer(Sub() Click(form, "btnNext_Click")))
         Assert.Equal("", form.txtStatus.Text)
     End Sub
 

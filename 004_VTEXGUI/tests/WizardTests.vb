@@ -50,6 +50,19 @@ Public Class WizardTests
     End Sub
 
     <Fact>
+    Public Sub StartWithASettingItCannotReadSaysSoOnceAndOpensTheWizard()
+        Dim key As RegistryKey = Registry.LocalMachine.OpenSubKey("Software", True).CreateSubKey("VtexGui")
+        key.SetValue("UseSave", "1")
+        key.SetValue("SkipWizard", "maybe")
+        Using splash As New frmLoading()
+            Click(splash, "Timer1_Tick")
+            Assert.Equal("Registry Error;", Answer(Sub() Click(splash, "Timer1_Tick")))
+            Assert.False(splash.Timer1.Enabled)
+        End Using
+        Assert.NotNull(OpenForm(Of frmWizard1)())
+    End Sub
+
+    <Fact>
     Public Sub TheWelcomeStepSavesTheSkipChoiceAndNextOpensTheSdkStep()
         Dim welcome As New frmWizard1()
         welcome.chkSkip.Checked = True
@@ -59,6 +72,16 @@ Public Class WizardTests
         Assert.Equal("1", Registry.LocalMachine.OpenSubKey("Software\VtexGui").GetValue("SkipWizard"))
         Assert.True(mbSkipWizard)
         Assert.NotNull(OpenForm(Of frmWizard2)())
+    End Sub
+
+    <Fact>
+    Public Sub TheGameStepShowsTheGameFolderBesideAShortContentFolder()
+        msWizSourceSDKPath = "D:\content\"
+        Using game As New frmWizardGame()
+            Click(game, "frmWizard1_Load")
+
+            Assert.Equal("D:\half-life 2\hl2\", game.txtGamePath.Text)
+        End Using
     End Sub
 
     <Fact>
