@@ -136,24 +136,24 @@ namespace Crafty
         // Raw memory is allocated first and constructed in place. If allocation returns null, the
         // pointer is left null instead of being constructed.
         CFileSystem* pFileSystemMemory = (CFileSystem*) global::Module1.@new(164U);
-        bool flag = false;
+        bool fileSystemInPlace = false;
         try
         {
-          this.pFileSystem = pFileSystemMemory == null ? (CFileSystem*) null : global::Module1.ConstructFileSystem(pFileSystemMemory, this.pGameInfo);
-          flag = true;
+          this.pFileSystem = pFileSystemMemory == null ? null : global::Module1.ConstructFileSystem(pFileSystemMemory, this.pGameInfo);
+          fileSystemInPlace = true;
         }
         finally
         {
           // Frees the raw block only when the constructor threw. On success the constructed object
           // owns it.
-          if (!flag)
-            global::Module1.delete((void*) pFileSystemMemory);
+          if (!fileSystemInPlace)
+            global::Module1.delete(pFileSystemMemory);
         }
         COVEngine* pEngineMemory = (COVEngine*) global::Module1.@new(200U);
         bool inPlace = false;
         try
         {
-          this.pEngine = pEngineMemory == null ? (COVEngine*) null : global::Module1.ConstructEngine(pEngineMemory, this.pFileSystem);
+          this.pEngine = pEngineMemory == null ? null : global::Module1.ConstructEngine(pEngineMemory, this.pFileSystem);
           inPlace = true;
         }
         finally
@@ -161,14 +161,14 @@ namespace Crafty
           // Same guard as the file system: the engine block is freed only if ConstructEngine
           // threw.
           if (!inPlace)
-            global::Module1.delete((void*) pEngineMemory);
+            global::Module1.delete(pEngineMemory);
         }
         this.pFileSystemBrowser = new CFileSystemBrowser(this.pConfiguration, this.pGameInfo, this.pFileSystem, false);
         this.pMaterialBrowser = new CMaterialBrowser(this.pConfiguration, this.pGameInfo, this.pFileSystem, this.pFileSystemBrowser, false);
         this.pModelBrowser = new CModelBrowser(this.pConfiguration, this.pGameInfo, this.pFileSystem, this.pFileSystemBrowser, false);
         this.pObjectViewerOptions = new CObjectViewerOptions(this.pFileSystem, this.pEngine);
         this.pAboutCrafty = new CAboutCrafty();
-        this.pFormConfigurationManager = new CFormConfigurationManager((Form) this);
+        this.pFormConfigurationManager = new CFormConfigurationManager(this);
         this.pProfiles = new CProfiles(this.lblProfile, this.btnProfileMenu, this.pGameInfo, this.pFileSystem);
         this.pRecentFiles = new CRecentFiles(this.btnRecentFiles);
         this.pEngineMutex = new Mutex();
@@ -267,16 +267,16 @@ namespace Crafty
       this.mnuMain.SuspendLayout();
       this.barMain.SuspendLayout();
       this.SuspendLayout();
-      this.pnlMain.Controls.Add((Control) this.pnlView);
+      this.pnlMain.Controls.Add(this.pnlView);
       this.pnlMain.Dock = DockStyle.Fill;
       this.pnlMain.Location = new Point(0, 0);
       this.pnlMain.Name = nameof (pnlMain);
       this.pnlMain.Size = new Size(592, 465);
       this.pnlMain.TabIndex = 0;
-      this.pnlView.Controls.Add((Control) this.picView);
-      this.pnlView.Controls.Add((Control) this.toolMain);
-      this.pnlView.Controls.Add((Control) this.mnuMain);
-      this.pnlView.Controls.Add((Control) this.barMain);
+      this.pnlView.Controls.Add(this.picView);
+      this.pnlView.Controls.Add(this.toolMain);
+      this.pnlView.Controls.Add(this.mnuMain);
+      this.pnlView.Controls.Add(this.barMain);
       this.pnlView.Dock = DockStyle.Fill;
       this.pnlView.Location = new Point(0, 0);
       this.pnlView.Name = "pnlView";
@@ -299,9 +299,9 @@ namespace Crafty
       this.picView.DragEnter += new DragEventHandler(this.picView_DragEnter);
       this.picView.Resize += new EventHandler(this.picView_Resize);
       this.toolMain.GripStyle = ToolStripGripStyle.Hidden;
-      toolStripItemArray1[0] = (ToolStripItem) this.btnToolOpen;
-      toolStripItemArray1[1] = (ToolStripItem) this.btnToolSpace1;
-      toolStripItemArray1[2] = (ToolStripItem) this.btnToolOptions;
+      toolStripItemArray1[0] = this.btnToolOpen;
+      toolStripItemArray1[1] = this.btnToolSpace1;
+      toolStripItemArray1[2] = this.btnToolOptions;
       this.toolMain.Items.AddRange(toolStripItemArray1);
       this.toolMain.Location = new Point(0, 24);
       this.toolMain.Name = "toolMain";
@@ -325,24 +325,24 @@ namespace Crafty
       this.btnToolOptions.ToolTipText = "Options";
       this.btnToolOptions.Click += new EventHandler(this.btnOptions_Click);
       ToolStripItem[] toolStripItemArray12 = new ToolStripItem[5];
-      toolStripItemArray12[0] = (ToolStripItem) this.btnFileMenu;
-      toolStripItemArray12[1] = (ToolStripItem) this.btnViewMenu;
-      toolStripItemArray12[2] = (ToolStripItem) this.btnRenderMenu;
-      toolStripItemArray12[3] = (ToolStripItem) this.btnSetup;
-      toolStripItemArray12[4] = (ToolStripItem) this.btnHelpMenu;
+      toolStripItemArray12[0] = this.btnFileMenu;
+      toolStripItemArray12[1] = this.btnViewMenu;
+      toolStripItemArray12[2] = this.btnRenderMenu;
+      toolStripItemArray12[3] = this.btnSetup;
+      toolStripItemArray12[4] = this.btnHelpMenu;
       this.mnuMain.Items.AddRange(toolStripItemArray12);
       this.mnuMain.Location = new Point(0, 0);
       this.mnuMain.Name = "mnuMain";
       this.mnuMain.Size = new Size(592, 24);
       this.mnuMain.TabIndex = 5;
       ToolStripItem[] toolStripItemArray13 = new ToolStripItem[7];
-      toolStripItemArray13[0] = (ToolStripItem) this.btnOpen;
-      toolStripItemArray13[1] = (ToolStripItem) this.btnRecentFiles;
-      toolStripItemArray13[2] = (ToolStripItem) this.btnFileSpace1;
-      toolStripItemArray13[3] = (ToolStripItem) this.btnExport;
-      toolStripItemArray13[4] = (ToolStripItem) this.btnOverlayMenu;
-      toolStripItemArray13[5] = (ToolStripItem) this.btnFileSpace2;
-      toolStripItemArray13[6] = (ToolStripItem) this.btnExit;
+      toolStripItemArray13[0] = this.btnOpen;
+      toolStripItemArray13[1] = this.btnRecentFiles;
+      toolStripItemArray13[2] = this.btnFileSpace1;
+      toolStripItemArray13[3] = this.btnExport;
+      toolStripItemArray13[4] = this.btnOverlayMenu;
+      toolStripItemArray13[5] = this.btnFileSpace2;
+      toolStripItemArray13[6] = this.btnExit;
       this.btnFileMenu.DropDownItems.AddRange(toolStripItemArray13);
       this.btnFileMenu.Name = "btnFileMenu";
       this.btnFileMenu.Size = new Size(35, 20);
@@ -369,8 +369,8 @@ namespace Crafty
       this.btnExport.Text = "&Export";
       this.btnExport.Click += new EventHandler(this.btnExport_Click);
       ToolStripItem[] toolStripItemArray14 = new ToolStripItem[2];
-      toolStripItemArray14[0] = (ToolStripItem) this.btnOpenOverlay;
-      toolStripItemArray14[1] = (ToolStripItem) this.btnCloseOverlay;
+      toolStripItemArray14[0] = this.btnOpenOverlay;
+      toolStripItemArray14[1] = this.btnCloseOverlay;
       this.btnOverlayMenu.DropDownItems.AddRange(toolStripItemArray14);
       this.btnOverlayMenu.Name = "btnOverlayMenu";
       this.btnOverlayMenu.Size = new Size(155, 22);
@@ -395,12 +395,12 @@ namespace Crafty
       this.btnExit.Text = "E&xit";
       this.btnExit.Click += new EventHandler(this.btnExit_Click);
       ToolStripItem[] toolStripItemArray15 = new ToolStripItem[6];
-      toolStripItemArray15[0] = (ToolStripItem) this.btnFileSystemBrowser;
-      toolStripItemArray15[1] = (ToolStripItem) this.btnMaterialBrowser;
-      toolStripItemArray15[2] = (ToolStripItem) this.btnModelBrowser;
-      toolStripItemArray15[3] = (ToolStripItem) this.btnViewSpace1;
-      toolStripItemArray15[4] = (ToolStripItem) this.btnResetCamera;
-      toolStripItemArray15[5] = (ToolStripItem) this.btnRenderSceneInfo;
+      toolStripItemArray15[0] = this.btnFileSystemBrowser;
+      toolStripItemArray15[1] = this.btnMaterialBrowser;
+      toolStripItemArray15[2] = this.btnModelBrowser;
+      toolStripItemArray15[3] = this.btnViewSpace1;
+      toolStripItemArray15[4] = this.btnResetCamera;
+      toolStripItemArray15[5] = this.btnRenderSceneInfo;
       this.btnViewMenu.DropDownItems.AddRange(toolStripItemArray15);
       this.btnViewMenu.Name = "btnViewMenu";
       this.btnViewMenu.Size = new Size(41, 20);
@@ -432,31 +432,31 @@ namespace Crafty
       this.btnRenderSceneInfo.Text = "Scene &Info";
       this.btnRenderSceneInfo.Click += new EventHandler(this.btnRenderSceneInfo_Click);
       ToolStripItem[] toolStripItemArray16 = new ToolStripItem[13];
-      toolStripItemArray16[0] = (ToolStripItem) this.btnWorldRenderMode;
-      toolStripItemArray16[1] = (ToolStripItem) this.btnModelRenderMode;
-      toolStripItemArray16[2] = (ToolStripItem) this.btnRenderSpace1;
-      toolStripItemArray16[3] = (ToolStripItem) this.btnCulling;
-      toolStripItemArray16[4] = (ToolStripItem) this.btnRenderSpace2;
-      toolStripItemArray16[5] = (ToolStripItem) this.btnRenderSky;
-      toolStripItemArray16[6] = (ToolStripItem) this.btnRenderFog;
-      toolStripItemArray16[7] = (ToolStripItem) this.bRenderModels;
-      toolStripItemArray16[8] = (ToolStripItem) this.btnRenderSpace3;
-      toolStripItemArray16[9] = (ToolStripItem) this.btnRenderLighting;
-      toolStripItemArray16[10] = (ToolStripItem) this.btnRenderDynamicLighting;
-      toolStripItemArray16[11] = (ToolStripItem) this.btnRenderSpace4;
-      toolStripItemArray16[12] = (ToolStripItem) this.btnDebug;
+      toolStripItemArray16[0] = this.btnWorldRenderMode;
+      toolStripItemArray16[1] = this.btnModelRenderMode;
+      toolStripItemArray16[2] = this.btnRenderSpace1;
+      toolStripItemArray16[3] = this.btnCulling;
+      toolStripItemArray16[4] = this.btnRenderSpace2;
+      toolStripItemArray16[5] = this.btnRenderSky;
+      toolStripItemArray16[6] = this.btnRenderFog;
+      toolStripItemArray16[7] = this.bRenderModels;
+      toolStripItemArray16[8] = this.btnRenderSpace3;
+      toolStripItemArray16[9] = this.btnRenderLighting;
+      toolStripItemArray16[10] = this.btnRenderDynamicLighting;
+      toolStripItemArray16[11] = this.btnRenderSpace4;
+      toolStripItemArray16[12] = this.btnDebug;
       this.btnRenderMenu.DropDownItems.AddRange(toolStripItemArray16);
       this.btnRenderMenu.Name = "btnRenderMenu";
       this.btnRenderMenu.Size = new Size(54, 20);
       this.btnRenderMenu.Text = "&Render";
       ToolStripItem[] toolStripItemArray17 = new ToolStripItem[7];
-      toolStripItemArray17[0] = (ToolStripItem) this.btnWorldRenderModeTextured;
-      toolStripItemArray17[1] = (ToolStripItem) this.btnWorldRenderModeSolid;
-      toolStripItemArray17[2] = (ToolStripItem) this.btnWorldRenderModeXRay;
-      toolStripItemArray17[3] = (ToolStripItem) this.btnWorldRenderModeWireframe;
-      toolStripItemArray17[4] = (ToolStripItem) this.btnWorldRenderModePoint;
-      toolStripItemArray17[5] = (ToolStripItem) this.btnRenderWorldSpace1;
-      toolStripItemArray17[6] = (ToolStripItem) this.btnWorldOverlay;
+      toolStripItemArray17[0] = this.btnWorldRenderModeTextured;
+      toolStripItemArray17[1] = this.btnWorldRenderModeSolid;
+      toolStripItemArray17[2] = this.btnWorldRenderModeXRay;
+      toolStripItemArray17[3] = this.btnWorldRenderModeWireframe;
+      toolStripItemArray17[4] = this.btnWorldRenderModePoint;
+      toolStripItemArray17[5] = this.btnRenderWorldSpace1;
+      toolStripItemArray17[6] = this.btnWorldOverlay;
       this.btnWorldRenderMode.DropDownItems.AddRange(toolStripItemArray17);
       this.btnWorldRenderMode.Name = "btnWorldRenderMode";
       this.btnWorldRenderMode.Size = new Size(165, 22);
@@ -493,13 +493,13 @@ namespace Crafty
       this.btnWorldOverlay.Text = "&Overlay";
       this.btnWorldOverlay.Click += new EventHandler(this.btnWorldOverlay_Click);
       ToolStripItem[] toolStripItemArray18 = new ToolStripItem[7];
-      toolStripItemArray18[0] = (ToolStripItem) this.btnModelRenderModeTextured;
-      toolStripItemArray18[1] = (ToolStripItem) this.btnModelRenderModeSolid;
-      toolStripItemArray18[2] = (ToolStripItem) this.btnModelRenderModeXRay;
-      toolStripItemArray18[3] = (ToolStripItem) this.btnModelRenderModeWireframe;
-      toolStripItemArray18[4] = (ToolStripItem) this.btnModelRenderModePoint;
-      toolStripItemArray18[5] = (ToolStripItem) this.btnRenderModelsSpace1;
-      toolStripItemArray18[6] = (ToolStripItem) this.btnModelOverlay;
+      toolStripItemArray18[0] = this.btnModelRenderModeTextured;
+      toolStripItemArray18[1] = this.btnModelRenderModeSolid;
+      toolStripItemArray18[2] = this.btnModelRenderModeXRay;
+      toolStripItemArray18[3] = this.btnModelRenderModeWireframe;
+      toolStripItemArray18[4] = this.btnModelRenderModePoint;
+      toolStripItemArray18[5] = this.btnRenderModelsSpace1;
+      toolStripItemArray18[6] = this.btnModelOverlay;
       this.btnModelRenderMode.DropDownItems.AddRange(toolStripItemArray18);
       this.btnModelRenderMode.Name = "btnModelRenderMode";
       this.btnModelRenderMode.Size = new Size(165, 22);
@@ -538,11 +538,11 @@ namespace Crafty
       this.btnRenderSpace1.Name = "btnRenderSpace1";
       this.btnRenderSpace1.Size = new Size(162, 6);
       ToolStripItem[] toolStripItemArray19 = new ToolStripItem[5];
-      toolStripItemArray19[0] = (ToolStripItem) this.btnCullingOcclusion;
-      toolStripItemArray19[1] = (ToolStripItem) this.btnCullingFrustum;
-      toolStripItemArray19[2] = (ToolStripItem) this.btnCullingBackface;
-      toolStripItemArray19[3] = (ToolStripItem) this.btnCullingSpace1;
-      toolStripItemArray19[4] = (ToolStripItem) this.btnCullingFreeze;
+      toolStripItemArray19[0] = this.btnCullingOcclusion;
+      toolStripItemArray19[1] = this.btnCullingFrustum;
+      toolStripItemArray19[2] = this.btnCullingBackface;
+      toolStripItemArray19[3] = this.btnCullingSpace1;
+      toolStripItemArray19[4] = this.btnCullingFreeze;
       this.btnCulling.DropDownItems.AddRange(toolStripItemArray19);
       this.btnCulling.Name = "btnCulling";
       this.btnCulling.Size = new Size(165, 22);
@@ -606,9 +606,9 @@ namespace Crafty
       this.btnRenderSpace4.Name = "btnRenderSpace4";
       this.btnRenderSpace4.Size = new Size(162, 6);
       ToolStripItem[] toolStripItemArray20 = new ToolStripItem[3];
-      toolStripItemArray20[0] = (ToolStripItem) this.btnDebugRenderSpecialMaterials;
-      toolStripItemArray20[1] = (ToolStripItem) this.btnDebugRenderLighting;
-      toolStripItemArray20[2] = (ToolStripItem) this.btnDebugRenderCollision;
+      toolStripItemArray20[0] = this.btnDebugRenderSpecialMaterials;
+      toolStripItemArray20[1] = this.btnDebugRenderLighting;
+      toolStripItemArray20[2] = this.btnDebugRenderCollision;
       this.btnDebug.DropDownItems.AddRange(toolStripItemArray20);
       this.btnDebug.Name = "btnDebug";
       this.btnDebug.Size = new Size(165, 22);
@@ -629,8 +629,8 @@ namespace Crafty
       this.btnDebugRenderCollision.Text = "&Collision";
       this.btnDebugRenderCollision.Click += new EventHandler(this.btnDebugRenderCollision_Click);
       ToolStripItem[] toolStripItemArray21 = new ToolStripItem[2];
-      toolStripItemArray21[0] = (ToolStripItem) this.btnProfileMenu;
-      toolStripItemArray21[1] = (ToolStripItem) this.btnOptions;
+      toolStripItemArray21[0] = this.btnProfileMenu;
+      toolStripItemArray21[1] = this.btnOptions;
       this.btnSetup.DropDownItems.AddRange(toolStripItemArray21);
       this.btnSetup.Name = "btnSetup";
       this.btnSetup.Size = new Size(47, 20);
@@ -643,8 +643,8 @@ namespace Crafty
       this.btnOptions.Text = "&Options";
       this.btnOptions.Click += new EventHandler(this.btnOptions_Click);
       ToolStripItem[] toolStripItemArray22 = new ToolStripItem[2];
-      toolStripItemArray22[0] = (ToolStripItem) this.btnConsole;
-      toolStripItemArray22[1] = (ToolStripItem) this.btnAbout;
+      toolStripItemArray22[0] = this.btnConsole;
+      toolStripItemArray22[1] = this.btnAbout;
       this.btnHelpMenu.DropDownItems.AddRange(toolStripItemArray22);
       this.btnHelpMenu.Name = "btnHelpMenu";
       this.btnHelpMenu.Size = new Size(40, 20);
@@ -660,8 +660,8 @@ namespace Crafty
       this.btnAbout.Text = "&About";
       this.btnAbout.Click += new EventHandler(this.btnAbout_Click);
       ToolStripItem[] toolStripItemArray23 = new ToolStripItem[2];
-      toolStripItemArray23[0] = (ToolStripItem) this.lblFilename;
-      toolStripItemArray23[1] = (ToolStripItem) this.lblProfile;
+      toolStripItemArray23[0] = this.lblFilename;
+      toolStripItemArray23[1] = this.lblProfile;
       this.barMain.Items.AddRange(toolStripItemArray23);
       this.barMain.Location = new Point(0, 443);
       this.barMain.Name = "barMain";
@@ -682,7 +682,7 @@ namespace Crafty
       this.dlgOpenOverlay.Title = "Open Overlay";
       this.AutoScaleBaseSize = new Size(5, 13);
       this.ClientSize = new Size(592, 465);
-      this.Controls.Add((Control) this.pnlMain);
+      this.Controls.Add(this.pnlMain);
       this.Icon = (Icon) resources.GetObject("$this.Icon");
       this.MainMenuStrip = this.mnuMain;
       this.Name = nameof (CObjectViewer);

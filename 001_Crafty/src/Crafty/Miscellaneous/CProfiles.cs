@@ -59,8 +59,7 @@ internal unsafe class CProfiles:IDisposable {
 	if(i<pMenuItem.DropDownItems.Count){
 	do{UpdateChecked((ToolStripMenuItem)pMenuItem.DropDownItems[i],pProfile);
 	i++;}while(i<pMenuItem.DropDownItems.Count);}}
-	else{byte flag=string.Compare((string)pMenuItem.Tag,pProfile,true)==0?(byte)1:(byte)0;
-	pMenuItem.Checked=flag!=0;}}
+	else{pMenuItem.Checked=string.Compare((string)pMenuItem.Tag,pProfile,true)==0;}}
 	
 	/// <summary>
 	/// Only a call with disposing true unhooks the profile-changed event.
