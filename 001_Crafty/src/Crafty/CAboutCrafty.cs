@@ -24,11 +24,11 @@ namespace Crafty
       btnOK.DialogResult = DialogResult.OK;
       btnOK.Location = new Point(197, 72);
       btnOK.Text = "OK";
-      this.AcceptButton = (IButtonControl) btnOK;
+      this.AcceptButton = btnOK;
       this.ClientSize = new Size(284, 107);
-      this.Controls.Add((Control) lblName);
-      this.Controls.Add((Control) lblVersion);
-      this.Controls.Add((Control) btnOK);
+      this.Controls.Add(lblName);
+      this.Controls.Add(lblVersion);
+      this.Controls.Add(btnOK);
       this.FormBorderStyle = FormBorderStyle.FixedDialog;
       this.MaximizeBox = false;
       this.MinimizeBox = false;

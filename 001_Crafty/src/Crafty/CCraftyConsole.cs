@@ -32,9 +32,9 @@ namespace Crafty
         btnClose.DialogResult = DialogResult.Cancel;
         btnClose.Dock = DockStyle.Bottom;
         btnClose.Text = "Close";
-        dlgConsole.Controls.Add((Control) txtMessages);
-        dlgConsole.Controls.Add((Control) btnClose);
-        dlgConsole.CancelButton = (IButtonControl) btnClose;
+        dlgConsole.Controls.Add(txtMessages);
+        dlgConsole.Controls.Add(btnClose);
+        dlgConsole.CancelButton = btnClose;
         dlgConsole.ClientSize = new Size(480, 240);
         dlgConsole.ShowInTaskbar = false;
         dlgConsole.StartPosition = FormStartPosition.CenterParent;

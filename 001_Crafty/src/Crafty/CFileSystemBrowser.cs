@@ -24,7 +24,7 @@ namespace Crafty
       this.pFileSystem = pFileSystem;
       this.tvFiles = new TreeView();
       this.tvFiles.Dock = DockStyle.Fill;
-      this.Controls.Add((Control) this.tvFiles);
+      this.Controls.Add(this.tvFiles);
       this.ClientSize = new Size(320, 420);
       this.ShowInTaskbar = bShowInTaskbar;
       this.Text = pTitle;
@@ -100,12 +100,12 @@ namespace Crafty
     {
       string pRoot = this.GetRoot();
       TreeNode pNode = new TreeNode(global::Module1.GetString(global::Module1.FileSystemGetProfile(this.pFileSystem)));
-      pNode.Tag = (object) pRoot;
+      pNode.Tag = pRoot;
       if (!Directory.Exists(pRoot))
         pNode.Nodes.Add("(folder not found: " + pRoot + ")");
       else
         CFileSystemBrowser.AddFolder(pNode, new DirectoryInfo(pRoot), pPatterns);
-      CTreeNodeSorter.Sort(pNode, (IComparer) new CFileSystemBrowser.CFolderFirstComparer());
+      CTreeNodeSorter.Sort(pNode, new CFileSystemBrowser.CFolderFirstComparer());
       return pNode;
     }
 
@@ -114,7 +114,7 @@ namespace Crafty
       foreach (DirectoryInfo pSubFolder in pFolder.GetDirectories())
       {
         TreeNode pSubNode = new TreeNode(pSubFolder.Name);
-        pSubNode.Tag = (object) pSubFolder.FullName;
+        pSubNode.Tag = pSubFolder.FullName;
         if (CFileSystemBrowser.AddFolder(pSubNode, pSubFolder, pPatterns))
           pNode.Nodes.Add(pSubNode);
       }

@@ -55,10 +55,10 @@ namespace Crafty
       {
         ToolStripMenuItem pItem = (ToolStripMenuItem) pChoice[0];
         this.pEngineMutex.WaitOne();
-        int iEngineValue = (int) *((byte*) this.pEngine + (int) pChoice[1]);
+        int iEngineValue = *((byte*) this.pEngine + (int) pChoice[1]);
         this.pEngineMutex.ReleaseMutex();
         pItem.Checked = global::Module1.ConfigurationGetValue(this.pConfiguration, "Render", (string) pChoice[2], iEngineValue) != 0;
-        ((EventHandler) pChoice[3])((object) pItem, EventArgs.Empty);
+        ((EventHandler) pChoice[3])(pItem, EventArgs.Empty);
       }
       this.pEngineMutex.WaitOne();
       int iWorldRenderMode = *(int*) ((IntPtr) this.pEngine + 56);
@@ -66,8 +66,8 @@ namespace Crafty
       this.pEngineMutex.ReleaseMutex();
       iWorldRenderMode = global::Module1.ConfigurationGetValue(this.pConfiguration, "Render", "WorldRenderMode", iWorldRenderMode);
       iModelRenderMode = global::Module1.ConfigurationGetValue(this.pConfiguration, "Render", "ModelRenderMode", iModelRenderMode);
-      this.btnWorldRenderMode_Click((object) this.WorldRenderModes[Math.Max(0, Math.Min(4, iWorldRenderMode))], EventArgs.Empty);
-      this.btnModelRenderMode_Click((object) this.ModelRenderModes[Math.Max(0, Math.Min(4, iModelRenderMode))], EventArgs.Empty);
+      this.btnWorldRenderMode_Click(this.WorldRenderModes[Math.Max(0, Math.Min(4, iWorldRenderMode))], EventArgs.Empty);
+      this.btnModelRenderMode_Click(this.ModelRenderModes[Math.Max(0, Math.Min(4, iModelRenderMode))], EventArgs.Empty);
       this.pRecentFiles.Open += new Action<string>(this.OpenFile);
     }
 
@@ -132,7 +132,7 @@ namespace Crafty
       global::Module1.DestroyString(&pFileName);
       if (bOpened == 0)
       {
-        int num = (int) MessageBox.Show("The file \"" + pFile + "\" could not be opened.", "Open File", MessageBoxButtons.OK, MessageBoxIcon.Error);
+        MessageBox.Show("The file \"" + pFile + "\" could not be opened.", "Open File", MessageBoxButtons.OK, MessageBoxIcon.Error);
         return;
       }
       this.lblFilename.Text = pFile;
@@ -162,7 +162,7 @@ namespace Crafty
       global::Module1.DestroyString(&pFileName);
       if (bExported == 0)
       {
-        int num = (int) MessageBox.Show("The file \"" + this.dlgExportFile.FileName + "\" could not be written.", "Export File", MessageBoxButtons.OK, MessageBoxIcon.Error);
+        MessageBox.Show("The file \"" + this.dlgExportFile.FileName + "\" could not be written.", "Export File", MessageBoxButtons.OK, MessageBoxIcon.Error);
       }
     }
 
@@ -178,7 +178,7 @@ namespace Crafty
       global::Module1.DestroyString(&pFileName);
       if (bOpened == 0)
       {
-        int num = (int) MessageBox.Show("The overlay \"" + this.dlgOpenOverlay.FileName + "\" could not be opened.", "Open Overlay", MessageBoxButtons.OK, MessageBoxIcon.Error);
+        MessageBox.Show("The overlay \"" + this.dlgOpenOverlay.FileName + "\" could not be opened.", "Open Overlay", MessageBoxButtons.OK, MessageBoxIcon.Error);
         return;
       }
       this.btnCloseOverlay.Enabled = true;

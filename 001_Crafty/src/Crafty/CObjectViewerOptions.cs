@@ -76,8 +76,8 @@ namespace Crafty
       btnCancel.DialogResult = DialogResult.Cancel;
       btnCancel.Location = new Point(309, 104);
       btnCancel.Text = "Cancel";
-      this.AcceptButton = (IButtonControl) btnOK;
-      this.CancelButton = (IButtonControl) btnCancel;
+      this.AcceptButton = btnOK;
+      this.CancelButton = btnCancel;
       this.ClientSize = new Size(396, 139);
       this.Controls.AddRange(new Control[] { lblSteamDirectory, this.txtSteamDirectory, btnBrowse, lblSteamUserName, this.txtSteamUserName, lblClearColor, this.btnClearColor, btnOK, btnCancel });
       this.FormBorderStyle = FormBorderStyle.FixedDialog;
