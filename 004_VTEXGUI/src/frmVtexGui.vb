@@ -134,7 +134,7 @@ Public Class frmVtexGui
             ' Shell waits at most 8000 ms and then returns even if vtex is still running. The
             ' success line below is written either way. The shader name is not quoted, so it must
             ' not contain spaces.
-            Shell("""" & sVtex_exe_loc & """" & sFolderTexture & " -mkdir -shader " & sShaderName & " " & strMessage, 1, True, 8000) ' Waited Till paused. You tell me when you pause VTEX, instand of just shell it.
+            Shell("""" & sVtex_exe_loc & """" & sFolderTexture & " -mkdir -shader " & sShaderName & " " & strMessage, AppWinStyle.NormalFocus, True, 8000) ' Waited Till paused. You tell me when you pause VTEX, instand of just shell it.
         Catch msg As Exception
             MessageBox.Show("The file vtex.exe or the path to the vtex.exe file might be invalid", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             txtStatus.Text = txtStatus.Text & vbNewLine & "There has been an error when attempting to use vtex"

@@ -27,7 +27,7 @@ Public Class frmWizard1
         ' a return variable from this self-generated
         ' window message.
         ReleaseCapture()
-        lngReturnValue = SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, CType(0, Object))
+        lngReturnValue = SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
     End Sub
     ''' <summary>
     ''' Releasing the capture and then sending a non-client button press on the caption makes
@@ -36,7 +36,7 @@ Public Class frmWizard1
     Private Sub frmVtexGui_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         Dim lngReturnValue As Long
         ReleaseCapture()
-        lngReturnValue = SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, CType(0, Object))
+        lngReturnValue = SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
     End Sub
     Private Sub frmWizard1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 

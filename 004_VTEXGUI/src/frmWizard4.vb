@@ -59,7 +59,7 @@ Partial Public Class frmWizard4
             ' Finds the last backslash (or slash), e.g. "C:\tex\a.tga" has it at 7, which leaves "C:\tex" to
             ' open.
             For f = 1 To Len(sCurrentDir)
-                sChar = CStr(Mid(sCurrentDir, f, 1))
+                sChar = Mid(sCurrentDir, f, 1)
                 If sChar = "\" Or sChar = "/" Then
                     iPosCount = f
                 End If

@@ -114,7 +114,7 @@ Public Class frmWizard6
 			If var <> "" Then var = Microsoft.VisualBasic.Left(var, i - 1)
 			' Embedded quotes are removed before the path is wrapped in quotes, so paths with
 			' spaces stay one argument. Style 3 opens Explorer maximized with focus.
-			Shell("explorer.exe " & Chr(34) & Replace(var, Chr(34), "") & Chr(34), 3)
+			Shell("explorer.exe " & Chr(34) & Replace(var, Chr(34), "") & Chr(34), AppWinStyle.MaximizedFocus)
 		Catch 
 		End Try
 	End Sub

@@ -12,7 +12,7 @@ Public Class frmWizard9
     Private Sub Form_MouseMove(ByVal Button As Integer, ByVal Shift As Integer, ByVal X As Single, ByVal Y As Single)
         Dim lngReturnValue As Long
         ReleaseCapture()
-        lngReturnValue = SendMessage(CInt(Me.Handle.ToInt32), WM_NCLBUTTONDOWN, HTCAPTION, 0)
+        lngReturnValue = SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
     End Sub
 
     ''' <summary>
@@ -23,7 +23,7 @@ Public Class frmWizard9
     Private Sub frmVtexGui_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         Dim lngReturnValue As Long
         ReleaseCapture()
-        lngReturnValue = SendMessage(CInt(Me.Handle.ToInt32), WM_NCLBUTTONDOWN, HTCAPTION, 0)
+        lngReturnValue = SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
     End Sub
 
     Private Sub frmWizard1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -261,7 +261,7 @@ Public Class frmWizardFinal
         nReturn = CopyFile(src, dest, CInt(FailIfDestExists))
 
         'true if success, otherwise false
-        APIFileCopy = CBool(nReturn > 0)
+        APIFileCopy = nReturn > 0
 
     End Function
 
