@@ -155,8 +155,8 @@ internal partial class Module1
     }
 
     /// <summary>
-    /// Zeroing the list base after deleting its 128 lists means a second unload skips
-    /// glDeleteLists. Texture name 0 is never passed to glDeleteTextures.
+    /// Zeroing the list base and the texture name after deleting them means a second unload skips
+    /// glDeleteLists and glDeleteTextures. Texture name 0 is never passed to glDeleteTextures.
     /// </summary>
     internal unsafe static void SpriteFontUnload(CSpriteFont* self)
     {
@@ -170,6 +170,7 @@ internal partial class Module1
         if (*(int*)texture != 0)
         {
             glDeleteTextures(1, texture);
+            *texture = 0U;
         }
     }
 
